@@ -1,0 +1,681 @@
+Imports System.IO
+
+Partial Public Class Frame_EditSkins
+
+    ''' <summary>
+    ''' This holds bare folder names, not full paths. Index i here always matches ListBox1.Items(i),
+    ''' and the load, save and delete code depend on that.
+    ''' </summary>
+    Dim allSkins() As String
+
+    Dim database As Database
+
+    Dim skinpfad As String
+
+    Dim bgImg As String
+
+    Dim streckenImg As String, streckenPos As Point
+    Dim ergebnisseImg As String, ergebnissePos As Point
+    Dim saisonwertungImg As String, saisonwertungPos As Point
+    Dim fahrerImg As String, fahrerPos As Point
+    Dim teamsImg As String, teamsPos As Point
+    Dim championsImg As String, championsPos As Point
+
+    Dim empty As String
+    Dim emptyBG As String
+
+    ''' <summary>
+    ''' -1 means no skin is selected. The picture and save buttons do nothing while it is -1.
+    ''' </summary>
+    Dim aktSkin As Integer = -1
+
+    ''' <summary>
+    ''' This is untyped, so it is Object. Calls such as initStartframe are resolved late, at run
+    ''' time, and a missing member shows up only as an exception there.
+    ''' </summary>
+    Dim super
+
+    ''' <summary>
+    ''' The six Übernehmen buttons are wired here with AddHandler, not with Handles. Adding a
+    ''' Handles clause to those handlers as well would make each click run twice.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Button9.Click, AddressOf Button9_Click
+        AddHandler Button10.Click, AddressOf Button10_Click
+        AddHandler Button13.Click, AddressOf Button13_Click
+        AddHandler Button16.Click, AddressOf Button16_Click
+        AddHandler Button19.Click, AddressOf Button19_Click
+        AddHandler Button22.Click, AddressOf Button22_Click
+    End Sub
+
+    ''' <summary>
+    ''' Call this before the form is used. Every path below is built by plain string concatenation,
+    ''' so pfad must end in a backslash.
+    ''' </summary>
+    Public Sub init(ByVal d As Database, ByVal s As Object)
+        Me.database = d
+        super = s
+        skinpfad = database.getTools.pfad & "images\skins\"
+        empty = database.getTools.pfad & "images\system\empty.gif"
+        emptyBG = database.getTools.pfad & "images\system\defaultBG.jpg"
+        Me.Opacity = database.getTools.getOpacity
+        loadAllSkins()
+    End Sub
+
+    Private Sub loadAllSkins()
+        ' GetDirectories returns full paths and throws if the skins folder does not exist.
+        allSkins = Directory.GetDirectories(skinpfad)
+        ListBox1.Items.Clear()
+        'das obere weglassen
+        Dim t() As String
+        For i = 0 To allSkins.Length - 1
+            ' Only the last path segment is kept. For example, "C:\app\images\skins\Classic"
+            ' becomes "Classic".
+            t = allSkins(i).Split("\")
+            allSkins(i) = t(t.Length - 1)
+            ListBox1.Items.Add(allSkins(i))
+        Next
+
+        ' The defaults are set even when no skin folder exists. After Clear the index is -1, so
+        ' setting it to 0 fires SelectedIndexChanged and loads the first skin.
+        setDefaultValues()
+        If allSkins.Length > 0 Then
+            ListBox1.SelectedIndex = 0
+        End If
+    End Sub
+
+    Private Sub Frame_EditSkins_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    End Sub
+
+
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' Clearing the list also fires this event with -1. The guard skips that case.
+        If ListBox1.SelectedIndex <> -1 Then
+            aktSkin = ListBox1.SelectedIndex
+            loadSkin(ListBox1.SelectedIndex)
+        End If
+    End Sub
+
+
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
+        If TextBox13.Text <> "" Then
+            Dim gutesMaedel As Boolean = True
+            For i = 0 To allSkins.Length - 1
+                ' Both sides are trimmed before they are compared. String.Compare with no options
+                ' is case-sensitive.
+                If String.Compare(allSkins(i).Trim, TextBox13.Text.Trim) = 0 Then
+                    gutesMaedel = False
+                End If
+            Next
+            If gutesMaedel Then
+
+                ' The old length is the index of the new slot. For example, with 3 skins newp is
+                ' 3, and ReDim Preserve allSkins(3) gives a length of 4.
+                Dim newp As Integer = allSkins.Length
+                ReDim Preserve allSkins(newp)
+
+                ' The name has to be stored before saveSkin, because saveSkin builds the folder
+                ' path from allSkins(id).
+                allSkins(newp) = TextBox13.Text
+                aktSkin = newp
+                loadSkin(newp)
+                ListBox1.Items.Add(TextBox13.Text)
+                ' Setting the index fires SelectedIndexChanged, so loadSkin runs for this skin a
+                ' second time.
+                ListBox1.SelectedIndex = newp
+                TextBox13.Text = ""
+                ' Until this save runs, the new skin exists only in memory and in the list. Here
+                ' its folder and pos.ini are created.
+                saveSkin(newp)
+            Else
+                MsgBox("Es existiert bereits ein Skin mit diesem Namen")
+            End If
+        Else
+            MsgBox("Bitte geben Sie einen Namen für den Skin ein")
+        End If
+
+    End Sub
+
+#Region "Pictures"
+
+    ''' <summary>
+    ''' This writes pos.ini first and then syncs each picture into the skin folder. Each picture
+    ''' follows the same rule: an empty field deletes the stored file, a different path replaces it,
+    ''' and the folder's own path leaves it untouched.
+    ''' </summary>
+    Private Sub saveSkin(ByVal id As Integer)
+
+        Try
+            '-----------------------------Position----------------------------
+            Dim dir As New DirectoryInfo(skinpfad & allSkins(id))
+            ' Create does nothing when the folder already exists.
+            dir.Create()
+            ' The StreamWriter overwrites any existing pos.ini.
+            Dim myTextWriter As New StreamWriter(skinpfad & allSkins(id) & "\pos.ini")
+
+            ' The file is six blocks of label, X and Y, 18 lines in all. The labels and their
+            ' order are the file format, so keep them in step with whatever reads pos.ini.
+            myTextWriter.WriteLine("Strecken")
+            myTextWriter.WriteLine(streckenPos.X)
+            myTextWriter.WriteLine(streckenPos.Y)
+
+            myTextWriter.WriteLine("Ergebnisse")
+            myTextWriter.WriteLine(ergebnissePos.X)
+            myTextWriter.WriteLine(ergebnissePos.Y)
+
+            myTextWriter.WriteLine("Saisonwertung")
+            myTextWriter.WriteLine(saisonwertungPos.X)
+            myTextWriter.WriteLine(saisonwertungPos.Y)
+
+            myTextWriter.WriteLine("Alle Fahrer")
+            myTextWriter.WriteLine(fahrerPos.X)
+            myTextWriter.WriteLine(fahrerPos.Y)
+
+            myTextWriter.WriteLine("Alle Teams")
+            myTextWriter.WriteLine(teamsPos.X)
+            myTextWriter.WriteLine(teamsPos.Y)
+
+            myTextWriter.WriteLine("Champions")
+            myTextWriter.WriteLine(championsPos.X)
+            myTextWriter.WriteLine(championsPos.Y)
+
+            myTextWriter.Close()
+
+            '-----------BG ---------------
+            Dim target As String = skinpfad & allSkins(id) & "\titel.jpg"
+            ' When the field already points at the target file, it is skipped. Deleting the target
+            ' and then copying from it would lose the picture.
+            If bgImg <> target Then
+                ' In Visual Basic, Nothing compares equal to "", so an unset field also counts as
+                ' removed.
+                If bgImg <> "" Then
+                    ' File.Copy does not overwrite by default, so the old file is deleted first.
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(bgImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+
+            '-----------------------------Champions----------------------------
+            target = skinpfad & allSkins(id) & "\Champions.jpg"
+            If championsImg <> target Then
+                If championsImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(championsImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+
+            '-----------------------------Ergebnisse----------------------------
+            target = skinpfad & allSkins(id) & "\Ergebnisse.jpg"
+            If ergebnisseImg <> target Then
+                If ergebnisseImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(ergebnisseImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+            '-----------------------------Fahrer----------------------------
+            target = skinpfad & allSkins(id) & "\Fahrer.jpg"
+            If fahrerImg <> target Then
+                If fahrerImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(fahrerImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+            '-----------------------------Saisonwertung----------------------------
+            target = skinpfad & allSkins(id) & "\Saisonwertung.jpg"
+            If saisonwertungImg <> target Then
+                If saisonwertungImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                    File.Copy(saisonwertungImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+            '-----------------------------Strecken----------------------------
+            target = skinpfad & allSkins(id) & "\Strecken.jpg"
+            If streckenImg <> target Then
+                If streckenImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(streckenImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+            '-----------------------------Teams----------------------------
+            target = skinpfad & allSkins(id) & "\Teams.jpg"
+            If teamsImg <> target Then
+                If teamsImg <> "" Then
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+
+                    File.Copy(teamsImg, target)
+                Else
+                    If File.Exists(target) Then
+                        File.Delete(target)
+                    End If
+                End If
+            End If
+            MsgBox("Skin erfolgreich gespeichert")
+            ' If initStartframe throws, the Catch below shows the error message after the success
+            ' message.
+            super.initStartframe()
+        Catch ex As Exception
+            ' Any files written or deleted before the failure stay that way.
+            MsgBox("Fehler beim Speichern")
+        End Try
+    End Sub
+#Region "Load"
+    ''' <summary>
+    ''' This loads the season-standings picture into Button1. The five handlers below do the same
+    ''' for the other slots: Button15 for Button3, Button21 for Button4, Button24 for Button5,
+    ''' Button18 for Button6 (stored as Champions), Button12 for Button2, and Button27 for the
+    ''' background.
+    ''' </summary>
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    saisonwertungImg = ofd.FileName
+
+                    With Button1
+                        Dim fs As FileStream
+                        ' The file is copied into a MemoryStream so that the Image does not depend
+                        ' on the file. Image.FromStream needs its stream for the image's whole
+                        ' lifetime, which is why ms is never closed.
+                        fs = New FileStream(saisonwertungImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        ' Visual Basic array bounds are upper bounds, so a 1000-byte file gives
+                        ' 1001 elements, and the last one stays 0.
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        ' The caption is cleared so that it is not drawn over the picture.
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    ' After a failed load the field is "", so the next save deletes this slot's
+                    ' stored picture. The button keeps whatever image it showed before.
+                    saisonwertungImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    streckenImg = ofd.FileName
+                    With Button3
+                        Dim fs As FileStream
+                        fs = New FileStream(streckenImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    streckenImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+
+    Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    fahrerImg = ofd.FileName
+                    With Button4
+                        Dim fs As FileStream
+                        fs = New FileStream(fahrerImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    fahrerImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    teamsImg = ofd.FileName
+                    With Button5
+                        Dim fs As FileStream
+                        fs = New FileStream(teamsImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    teamsImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    championsImg = ofd.FileName
+                    With Button6
+                        Dim fs As FileStream
+                        fs = New FileStream(championsImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    championsImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    ergebnisseImg = ofd.FileName
+                    With Button2
+                        Dim fs As FileStream
+                        fs = New FileStream(ergebnisseImg, FileMode.Open)
+                        Dim binreader As BinaryReader
+                        binreader = New BinaryReader(fs)
+                        Dim length As Long
+                        length = fs.Length
+                        Dim bytImg(length) As Byte
+                        binreader.Read(bytImg, 0, length)
+                        Dim ms As MemoryStream = New MemoryStream()
+                        ms.Write(bytImg, 0, bytImg.Length)
+                        ms.Position = 0
+                        .Image = Image.FromStream(ms)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
+                        .Text = ""
+                    End With
+                Catch ex As Exception
+                    ergebnisseImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
+        If aktSkin <> -1 Then
+            Dim ofd As New OpenFileDialog
+            ofd.AddExtension = True
+            ofd.DefaultExt = "jpg"
+            If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Try
+                    bgImg = ofd.FileName
+                    Dim fs As FileStream
+                    fs = New FileStream(bgImg, FileMode.Open)
+                    Dim binreader As BinaryReader
+                    binreader = New BinaryReader(fs)
+                    Dim length As Long
+                    length = fs.Length
+                    Dim bytImg(length) As Byte
+                    binreader.Read(bytImg, 0, length)
+                    Dim ms As MemoryStream = New MemoryStream()
+                    ms.Write(bytImg, 0, bytImg.Length)
+                    ms.Position = 0
+                    PictureBox1.Image = Image.FromStream(ms)
+                    fs.Dispose()
+                    fs.Close()
+                    binreader.Close()
+                Catch ex As Exception
+                    bgImg = ""
+                    MsgBox("Fehler beim Laden des Bildes")
+                End Try
+            End If
+        End If
+    End Sub
+#End Region
+#Region "delete"
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
+        ' Load reads the default background synchronously. With bgImg set to "", the next save
+        ' deletes titel.jpg.
+        PictureBox1.Image.Dispose()
+        PictureBox1.ImageLocation = emptyBG
+        PictureBox1.Load()
+        bgImg = ""
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Button1.Image.Dispose()
+        ' The placeholder is only for display. The empty field makes the next save delete
+        ' Saisonwertung.jpg, and the caption comes back because the placeholder shows nothing.
+        Button1.Image = Image.FromFile(empty)
+        Button1.Text = "Saisonwertung"
+        saisonwertungImg = ""
+    End Sub
+
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
+        Button3.Image.Dispose()
+        Button3.Image = Image.FromFile(empty)
+        Button3.Text = "Strecken"
+        streckenImg = ""
+    End Sub
+
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
+        Button4.Image.Dispose()
+        Button4.Image = Image.FromFile(empty)
+        Button4.Text = "Alle Fahrer"
+        fahrerImg = ""
+    End Sub
+
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
+        Button2.Image.Dispose()
+        Button2.Image = Image.FromFile(empty)
+        Button2.Text = "Ergebnisse"
+        ergebnisseImg = ""
+    End Sub
+
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
+        Button6.Image.Dispose()
+        Button6.Image = Image.FromFile(empty)
+        Button6.Text = "Alle Meister"
+        championsImg = ""
+    End Sub
+
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        Button5.Image.Dispose()
+        Button5.Image = Image.FromFile(empty)
+        Button5.Text = "Alle Teams"
+        teamsImg = ""
+    End Sub
+#End Region
+
+
+#End Region
+
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
+        If aktSkin <> -1 Then
+            ' ListBox1.SelectedIndex equals aktSkin here, because the selection handler sets both.
+            saveSkin(ListBox1.SelectedIndex)
+        Else
+            MsgBox("Kein Skin ausgewählt")
+        End If
+
+    End Sub
+
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
+        Try
+
+            If aktSkin <> -1 Then
+
+                If MsgBox("Möchten Sie diesen Skin wirklich unwiderruflich löschen?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Löschen?") = Microsoft.VisualBasic.MsgBoxResult.Yes Then
+                    ' The displayed images are released first, so none of them still holds a skin
+                    ' file open while the folder is emptied.
+                    Button1.Image.Dispose()
+                    Button2.Image.Dispose()
+                    Button3.Image.Dispose()
+                    Button4.Image.Dispose()
+                    Button5.Image.Dispose()
+                    Button6.Image.Dispose()
+                    PictureBox1.Image.Dispose()
+
+                    Dim pfad As String = skinpfad & ListBox1.SelectedItem
+                    If File.Exists(pfad & "\Champions.jpg") Then File.Delete(pfad & "\Champions.jpg")
+                    If File.Exists(pfad & "\Ergebnisse.jpg") Then File.Delete(pfad & "\Ergebnisse.jpg")
+                    If File.Exists(pfad & "\Fahrer.jpg") Then File.Delete(pfad & "\Fahrer.jpg")
+                    If File.Exists(pfad & "\Saisonwertung.jpg") Then File.Delete(pfad & "\Saisonwertung.jpg")
+                    If File.Exists(pfad & "\Strecken.jpg") Then File.Delete(pfad & "\Strecken.jpg")
+                    If File.Exists(pfad & "\Teams.jpg") Then File.Delete(pfad & "\Teams.jpg")
+                    If File.Exists(pfad & "\titel.jpg") Then File.Delete(pfad & "\titel.jpg")
+                    ' File.Delete does not throw when the file is missing, so no existence check
+                    ' is needed.
+                    File.Delete(pfad & "\pos.ini")
+                    Dim dir As New DirectoryInfo(pfad)
+                    ' This delete is not recursive. It throws if the folder still holds any file
+                    ' other than the seven removed above, and by then those seven are already
+                    ' gone.
+                    dir.Delete()
+                    ' Entries after the deleted one shift down one place. For example, with 4
+                    ' skins and index 1 removed, items 2 and 3 move to 1 and 2.
+                    For i = ListBox1.SelectedIndex To allSkins.Length - 2
+                        allSkins(i) = allSkins(i + 1)
+                    Next
+
+                    Dim newp As Integer = allSkins.Length
+                    ' The upper bound becomes length - 2, so the array shrinks by one. With a
+                    ' single skin this is -1, which gives an empty array.
+                    ReDim Preserve allSkins(newp - 2)
+                    ' The index is reset before the reload, and loadAllSkins then selects the
+                    ' first remaining skin, if there is one.
+                    aktSkin = -1
+                    loadAllSkins()
+                    super.initStartframe
+
+                    MsgBox("Skin wurde gelöscht")
+
+                End If
+            Else
+                MsgBox("Es wurde kein Skin ausgewählt")
+
+            End If
+        Catch ex As Exception
+            MsgBox("Fehler beim Löschen")
+        End Try
+    End Sub
+End Class
