@@ -1232,6 +1232,14 @@ Public Class Database
         FileWriter.WriteLine(sortByPoints)
         FileWriter.WriteLine("!SortByPoints")
 
+        ' The terms-of-use marker is the last line init_Database reads: one space while the terms
+        ' are not accepted.
+        If acceptTOU = False Then
+            FileWriter.WriteLine(" ")
+        Else
+            FileWriter.WriteLine("")
+        End If
+
         FileWriter.Close()
 
         For i = 0 To nrOfRaceSeries - 1

@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds Racing DB and starts it under Mono, on the display in DISPLAY or else under Xvfb.
+set -eo pipefail
+root=$(cd "$(dirname "$0")" && pwd)
+gcc -shared -fPIC -O2 -o "$root/stubs/winpath/libwinpath.so" "$root/stubs/winpath/winpath.c" -ldl
+dotnet build "$root/src/RacingDB.vbproj" -nologo -v q
+export MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so"
+if [ -n "$DISPLAY" ]; then
+    mono "$root/src/bin/Debug/net48/RacingDB.exe"
+else
+    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$root/src/bin/Debug/net48/RacingDB.exe"
+fi

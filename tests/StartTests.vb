@@ -1,0 +1,45 @@
+''' <summary>Issue 2: the first start, the terms of use and the build of the main window.</summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub FirstStartShowsTermsAndNoTab()
+        ResetData()
+        Dim s As Start = StartProgram()
+        Assert.True(Forms.Frame_Nutzungsbedingungen.Visible)
+        Assert.Equal("Akzeptieren", Forms.Frame_Nutzungsbedingungen.Button1.Text)
+        Assert.Equal(0, s.TabControl1.TabCount)
+        Assert.False(s.Controls.Contains(s.MenuStrip1))
+        s.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AcceptBuildsTabsAndNextStartSkipsTerms()
+        Dim s As Start = AcceptedStart()
+        Assert.True(s.Controls.Contains(s.MenuStrip1))
+        Assert.Contains("Keine weiteren", s.Panel1.Controls.Cast(Of Control).Select(Function(c) c.Text))
+        s.Close()
+        Forms.Frame_Nutzungsbedingungen.Close()
+        s = StartProgram()
+        Assert.False(Forms.Frame_Nutzungsbedingungen.Visible)
+        Assert.True(DbOf(s).getAcceptTOU)
+        s.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FlushBeforeAcceptanceKeepsTerms()
+        ResetData()
+        Dim db As New Database
+        db.init_Database()
+        db.addNation("Deutschland")
+        db.flush()
+        Assert.False(ReadAgain().getAcceptTOU)
+    End Sub
+
+    <Fact>
+    Public Sub MessageBoxIsAnswered()
+        Using boxes As New MessageBoxes()
+            MsgBox("Hallo", MsgBoxStyle.OkOnly, "Titel")
+            Assert.Equal({"Hallo"}, boxes.Texts)
+        End Using
+    End Sub
+End Class
