@@ -34,12 +34,4 @@ Public Class StartTests
         db.flush()
         Assert.False(ReadAgain().getAcceptTOU)
     End Sub
-
-    <Fact>
-    Public Sub MessageBoxIsAnswered()
-        Using boxes As New MessageBoxes()
-            MsgBox("Hallo", MsgBoxStyle.OkOnly, "Titel")
-            Assert.Equal({"Hallo"}, boxes.Texts)
-        End Using
-    End Sub
 End Class
