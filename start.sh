@@ -4,7 +4,8 @@ set -eo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 gcc -shared -fPIC -O2 -o "$root/stubs/winpath/libwinpath.so" "$root/stubs/winpath/winpath.c" -ldl
 dotnet build "$root/src/RacingDB.vbproj" -nologo -v q
-export MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so"
+# The update window reaches its server through http_proxy: the stand-in update server (README).
+export MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so" http_proxy=http://127.0.0.1:8089
 if [ -n "$DISPLAY" ]; then
     mono "$root/src/bin/Debug/net48/RacingDB.exe"
 else

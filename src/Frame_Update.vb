@@ -263,7 +263,7 @@ Public Class Frame_Update
         End If
         If (line.CompareTo("#Series_Version_1.5") = 0) Then
             line = parser.ReadLine()
-            While line.CompareTo("!Series_Series_Version_1.5") <> 0
+            While line.CompareTo("!Series_Version_1.5") <> 0
                 ReDim Preserve seriesList(nrOfUpdateFiles)
                 Dim faktory As New UpdateInfo
                 nextEntry = line.Split("=")
