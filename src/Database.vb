@@ -56,7 +56,7 @@ Public Class Database
         Folders = Directory.GetDirectories(location)
 
         For i = 0 To Folders.Length - 1
-            folder = Folders(i).Split("\")
+            folder = Folders(i).Split("\"c, "/"c)
             Folders(i) = folder(folder.Length - 1)
         Next
 
@@ -975,10 +975,10 @@ Public Class Database
                 For i = 0 To Anzahl - 1
                     tempString = FileReader.ReadLine()
                     tid = 0
-                    While ((String.Compare(tempString, allRaceSeries(nrOfRaceSeries).getTeamAt(tid).getName) <> 0) And (tid <= allRaceSeries(nrOfRaceSeries).getNrOfTeams))
+                    While (tid < allRaceSeries(nrOfRaceSeries).getNrOfTeams) AndAlso (String.Compare(tempString, allRaceSeries(nrOfRaceSeries).getTeamAt(tid).getName) <> 0)
                         tid += 1
                     End While
-                    If tid <= allRaceSeries(nrOfRaceSeries).getNrOfTeams Then
+                    If tid < allRaceSeries(nrOfRaceSeries).getNrOfTeams Then
                         tempInt = tid
                         tempDouble = Double.Parse(FileReader.ReadLine())
                     Else
@@ -1012,7 +1012,7 @@ Public Class Database
             polerounds = Integer.Parse(FileReader.ReadLine())
             fastestrounds = Integer.Parse(FileReader.ReadLine())
             points = Double.Parse(FileReader.ReadLine())
-            allRaceSeries(nrOfRaceSeries).addDriver(i, vname, nname, geb, country, won, polerounds, fastestrounds, points)
+            allRaceSeries(nrOfRaceSeries).addDriver(i, vname, nname, geb, country, won, fastestrounds, polerounds, points)
             vname = FileReader.ReadLine
             i = i + 1
         End While
@@ -1047,10 +1047,10 @@ Public Class Database
                     'jetzt Team einlesen
                     tempName = FileReader.ReadLine
                     tid = 0
-                    While ((String.Compare(tempName, allRaceSeries(nrOfRaceSeries).getTeamAt(tid).getName) <> 0) And (tid <= allRaceSeries(nrOfRaceSeries).getNrOfTeams))
+                    While (tid < allRaceSeries(nrOfRaceSeries).getNrOfTeams) AndAlso (String.Compare(tempName, allRaceSeries(nrOfRaceSeries).getTeamAt(tid).getName) <> 0)
                         tid += 1
                     End While
-                    If tid > allRaceSeries(nrOfRaceSeries).getNrOfTeams Then
+                    If tid >= allRaceSeries(nrOfRaceSeries).getNrOfTeams Then
                         MessageBox.Show("Das Team " & tempName & " gibt es net!!", _
                                         "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If

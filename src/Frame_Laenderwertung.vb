@@ -97,7 +97,7 @@ Public Class Frame_Laenderwertung
         While fertig = False
             fertig = True
             'Sortiere nach Punkten
-            For b = 0 To allNationsLength(rs) - 2
+            For b = 0 To allNationsLength(rs) - 1
                 If allNations(rs, b).getPoints < allNations(rs, b + 1).getPoints Then
                     temp = allNations(rs, b)
                     allNations(rs, b) = allNations(rs, b + 1)
@@ -125,7 +125,7 @@ Public Class Frame_Laenderwertung
             fertig = True
 
             'Sortiere nach Titeln
-            For b = 0 To allNationsLength(rs) - 2
+            For b = 0 To allNationsLength(rs) - 1
                 If allNations(rs, b).getChamps < allNations(rs, b + 1).getChamps Then
                     temp = allNations(rs, b)
                     allNations(rs, b) = allNations(rs, b + 1)
