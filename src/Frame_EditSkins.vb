@@ -678,27 +678,175 @@ Partial Public Class Frame_EditSkins
             MsgBox("Fehler beim Löschen")
         End Try
     End Sub
+    ''' <summary>
+    ''' Empties every picture field and shows the placeholders: emptyBG in PictureBox1 and empty
+    ''' with its caption on each preview button, so the delete handlers always find an image to
+    ''' dispose. The positions come from images\system\defaultpos.ini, which Start also uses for a
+    ''' skin without pos.ini.
+    ''' </summary>
     Private Sub setDefaultValues()
+        bgImg = ""
+        saisonwertungImg = ""
+        ergebnisseImg = ""
+        streckenImg = ""
+        championsImg = ""
+        fahrerImg = ""
+        teamsImg = ""
+
+        PictureBox1.Image = Image.FromFile(emptyBG)
+        Button1.Image = Image.FromFile(empty)
+        Button1.Text = "Saisonwertung"
+        Button2.Image = Image.FromFile(empty)
+        Button2.Text = "Ergebnisse"
+        Button3.Image = Image.FromFile(empty)
+        Button3.Text = "Strecken"
+        Button4.Image = Image.FromFile(empty)
+        Button4.Text = "Alle Fahrer"
+        Button5.Image = Image.FromFile(empty)
+        Button5.Text = "Alle Teams"
+        Button6.Image = Image.FromFile(empty)
+        Button6.Text = "Alle Meister"
+
+        readPositions(database.getTools.pfad & "images\system\defaultpos.ini")
     End Sub
 
+    ''' <summary>
+    ''' Reads six blocks of label, X and Y in the order saveSkin writes them, keeps each position in
+    ''' its field, puts it into its group's text boxes and moves the preview button there.
+    ''' </summary>
+    Private Sub readPositions(ByVal datei As String)
+        Dim fileReader As New StreamReader(datei)
+        ' Each label line is skipped. The X line is read before the Y line, because arguments are
+        ' evaluated left to right.
+        fileReader.ReadLine()
+        streckenPos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.ReadLine()
+        ergebnissePos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.ReadLine()
+        saisonwertungPos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.ReadLine()
+        fahrerPos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.ReadLine()
+        teamsPos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.ReadLine()
+        championsPos = New Point(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine))
+        fileReader.Close()
+
+        TextBox1.Text = saisonwertungPos.X
+        TextBox2.Text = saisonwertungPos.Y
+        Button1.Location = saisonwertungPos
+        TextBox4.Text = ergebnissePos.X
+        TextBox3.Text = ergebnissePos.Y
+        Button2.Location = ergebnissePos
+        TextBox6.Text = streckenPos.X
+        TextBox5.Text = streckenPos.Y
+        Button3.Location = streckenPos
+        TextBox8.Text = championsPos.X
+        TextBox7.Text = championsPos.Y
+        Button6.Location = championsPos
+        TextBox10.Text = fahrerPos.X
+        TextBox9.Text = fahrerPos.Y
+        Button4.Location = fahrerPos
+        TextBox12.Text = teamsPos.X
+        TextBox11.Text = teamsPos.Y
+        Button5.Location = teamsPos
+    End Sub
+
+    ''' <summary>
+    ''' Reads a picture through a MemoryStream, as Button7_Click does, so the file is not held open
+    ''' and saveSkin can still replace it.
+    ''' </summary>
+    Private Function readImage(ByVal datei As String) As Image
+        Dim fs As FileStream
+        fs = New FileStream(datei, FileMode.Open)
+        Dim binreader As BinaryReader
+        binreader = New BinaryReader(fs)
+        Dim length As Long
+        length = fs.Length
+        Dim bytImg(length) As Byte
+        binreader.Read(bytImg, 0, length)
+        Dim ms As MemoryStream = New MemoryStream()
+        ms.Write(bytImg, 0, bytImg.Length)
+        ms.Position = 0
+        readImage = Image.FromStream(ms)
+        fs.Dispose()
+        fs.Close()
+        binreader.Close()
+    End Function
+
+    ''' <summary>
+    ''' Starts from the defaults and then shows what the skin's folder holds. A picture field gets
+    ''' exactly the path saveSkin builds for it, so saving again leaves that file alone. A folder
+    ''' that does not exist yet (Neu) just keeps the defaults.
+    ''' </summary>
     Private Sub loadSkin(ByVal id As Integer)
+        setDefaultValues()
+        Dim pfad As String = skinpfad & allSkins(id)
+        If File.Exists(pfad & "\pos.ini") Then
+            readPositions(pfad & "\pos.ini")
+        End If
+
+        If File.Exists(pfad & "\titel.jpg") Then
+            bgImg = pfad & "\titel.jpg"
+            PictureBox1.Image = readImage(bgImg)
+        End If
+        showButtonImage(pfad & "\Saisonwertung.jpg", Button1, saisonwertungImg)
+        showButtonImage(pfad & "\Ergebnisse.jpg", Button2, ergebnisseImg)
+        showButtonImage(pfad & "\Strecken.jpg", Button3, streckenImg)
+        showButtonImage(pfad & "\Fahrer.jpg", Button4, fahrerImg)
+        showButtonImage(pfad & "\Teams.jpg", Button5, teamsImg)
+        showButtonImage(pfad & "\Champions.jpg", Button6, championsImg)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the picture in a preview button in place of its caption when the file exists, and
+    ''' keeps its path in feld.
+    ''' </summary>
+    Private Sub showButtonImage(ByVal datei As String, ByVal vorschau As Button, ByRef feld As String)
+        If File.Exists(datei) Then
+            feld = datei
+            vorschau.Image = readImage(datei)
+            vorschau.Text = ""
+        End If
+    End Sub
+
+#Region "Position"
+    ''' <summary>
+    ''' Takes X and Y from a group's text boxes, keeps the position in pos and moves the preview
+    ''' there. Nothing is written until Speichern. When a box does not hold a whole number, Parse
+    ''' throws before pos is set, so the position stays as it was.
+    ''' </summary>
+    Private Sub uebernehmen(ByVal x As TextBox, ByVal y As TextBox, ByVal vorschau As Button, ByRef pos As Point)
+        Try
+            pos = New Point(Integer.Parse(x.Text), Integer.Parse(y.Text))
+            vorschau.Location = pos
+        Catch ex As Exception
+            MsgBox("Fehler beim Übernehmen der Position")
+        End Try
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox1, TextBox2, Button1, saisonwertungPos)
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox4, TextBox3, Button2, ergebnissePos)
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox6, TextBox5, Button3, streckenPos)
     End Sub
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox8, TextBox7, Button6, championsPos)
     End Sub
 
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox10, TextBox9, Button4, fahrerPos)
     End Sub
 
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        uebernehmen(TextBox12, TextBox11, Button5, teamsPos)
     End Sub
+#End Region
 End Class
