@@ -326,7 +326,7 @@ Public Class Database
     ''' are made absolute first, so ".." parts are resolved before comparing, and an empty pfad
     ''' means the current directory. Any path error counts as outside.
     ''' </summary>
-    Private Function isInsideDataFolder(ByVal name As String) As Boolean
+    Friend Function isInsideDataFolder(ByVal name As String) As Boolean
         Try
             Dim baseFull As String = Path.GetFullPath(If(String.IsNullOrEmpty(tools.pfad), ".", tools.pfad))
             ' The trailing separator keeps a sibling such as "D:\db2\" from passing as inside
