@@ -1,0 +1,85 @@
+Imports System.Reflection
+
+''' <summary>Issue 10: Bearbeiten → Datenbank bearbeiten → Länder (Frame_EditLaenderliste).</summary>
+Public Class NationsTests
+
+    Private Function OpenNations() As Frame_EditLaenderliste
+        StartWithTestSeries().LänderlisteToolStripMenuItem1.PerformClick()
+        Return Forms.Frame_EditLaenderliste
+    End Function
+
+    Private Function NationsInInitIni() As String()
+        Dim lines = DataFile("init.ini").Split({vbCrLf, vbLf}, StringSplitOptions.None)
+        Return lines.SkipWhile(Function(l) l <> "#Nations").Skip(1).TakeWhile(Function(l) l <> "!Nations").ToArray()
+    End Function
+
+    ''' <summary>Answers the next file dialog (Mono's) with the given file, as a user types it and clicks Open.</summary>
+    Private Function ChooseFile(ByVal file As String) As Timer
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.GetType.Name = "DialogForm" AndAlso f.Visible Then
+                                       t.Stop()
+                                       Dim owner = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), ComboBox).Text = file
+                                       CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), Button).PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub AddedNationIsInInitIniInSortedOrder()
+        Dim f = OpenNations()
+        f.TextBox1.Text = "England"
+        f.Button1.PerformClick()
+        Assert.Equal({"Belgien", "Deutschland", "England", "Frankreich", "Italien"}, NationsInInitIni())
+        Assert.Equal("England", f.ListBox1.SelectedItem)
+    End Sub
+
+    <Fact>
+    Public Sub RemovedNationIsGone()
+        Dim f = OpenNations()
+        f.ListBox1.SelectedItem = "Frankreich"
+        Using boxes As New MessageBoxes(DialogResult.Yes)
+            f.Button2.PerformClick()
+        End Using
+        Assert.Equal({"Belgien", "Deutschland", "Italien"}, NationsInInitIni())
+        Assert.Equal({"Belgien", "Deutschland", "Italien"}, f.ListBox1.Items.Cast(Of String).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub EmptyOrExistingNameChangesNothing()
+        Dim f = OpenNations()
+        Dim before As String = DataFile("init.ini")
+        Using boxes As New MessageBoxes()
+            For Each name In {"  ", "deutschland"}
+                f.TextBox1.Text = name
+                f.Button1.PerformClick()
+            Next
+            Assert.Equal(2, boxes.Texts.Count)
+        End Using
+        Assert.Equal(before, DataFile("init.ini"))
+        Assert.Equal(4, f.ListBox1.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub FlagIsLoadedAndDeleted()
+        Dim f = OpenNations()
+        Dim flag As String = Path.Combine(DataDir, "images", "Italien.jpg")
+        f.ListBox1.SelectedItem = "Italien"
+        Assert.False(f.Button4.Enabled)
+        Using ChooseFile(Path.Combine(DataDir, "images", "system", "driver.jpg"))
+            f.Button3.PerformClick()
+        End Using
+        Assert.True(File.Exists(flag))
+        Assert.True(f.Button4.Enabled)
+        Using boxes As New MessageBoxes(DialogResult.Yes)
+            f.Button4.PerformClick()
+        End Using
+        Assert.False(File.Exists(flag))
+        Assert.False(f.Button4.Enabled)
+    End Sub
+End Class
