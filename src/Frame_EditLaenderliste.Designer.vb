@@ -116,6 +116,7 @@ Partial Class Frame_EditLaenderliste
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBox1.TabIndex = 16
         Me.PictureBox1.TabStop = False
+        Me.PictureBox1.WaitOnLoad = True
         '
         'Frame_EditLaenderliste
         '

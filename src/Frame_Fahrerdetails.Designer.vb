@@ -131,6 +131,7 @@ Partial Class Frame_Fahrerdetails
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBox1.TabIndex = 2
         Me.PictureBox1.TabStop = False
+        Me.PictureBox1.WaitOnLoad = True
         '
         'Frame_Fahrerdetails
         '
