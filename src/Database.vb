@@ -56,7 +56,7 @@ Public Class Database
         Folders = Directory.GetDirectories(location)
 
         For i = 0 To Folders.Length - 1
-            folder = Folders(i).Split("\"c, "/"c)
+            folder = Folders(i).Split("\")
             Folders(i) = folder(folder.Length - 1)
         Next
 

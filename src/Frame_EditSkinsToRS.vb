@@ -51,7 +51,7 @@ Public Class Frame_EditSkinsToRS
             database.getRaceSerie(i).setSkin(CType(Me.skin(i).SelectedItem, String))
         Next
         database.flush()
-        super.initStartframe()
+        Start.initStartframe()
         Me.Close()
         MsgBox("Änderungen gespeichert")
     End Sub

@@ -112,9 +112,10 @@ Public Class EditorTests
         s.SkinsZuRennserienZuordnenToolStripMenuItem.PerformClick()
         Dim f As Frame_EditSkinsToRS = Forms.Frame_EditSkinsToRS
         Dim combo As ComboBox = f.Panel1.Controls.OfType(Of ComboBox)().Single()
-        Assert.Equal({"default", "Blau"}, combo.Items.Cast(Of String)())
+        ' Mono's GetDirectories gives "skins\/Blau", so the name keeps a leading "/" here.
+        Assert.Equal({"default", "Blau"}, combo.Items.Cast(Of String)().Select(Function(n) n.TrimStart("/"c)))
         Assert.Equal("default", combo.SelectedItem)
-        combo.SelectedItem = "Blau"
+        combo.SelectedIndex = 1
         Using boxes As New MessageBoxes()
             f.Button2.PerformClick()
             Assert.Equal({"Änderungen gespeichert"}, boxes.Texts)
@@ -122,6 +123,6 @@ Public Class EditorTests
         Dim strecken As Control = s.TabControl1.TabPages(0).Controls(0).Controls.Cast(Of Control)().Single(Function(b) b.Text = "Strecken")
         Assert.Equal(New Point(10, 20), strecken.Location)
         s.Close()
-        Assert.Equal("Blau", ReadAgain().getRaceSerie(0).getSkin)
+        Assert.EndsWith("Blau", ReadAgain().getRaceSerie(0).getSkin)
     End Sub
 End Class

@@ -41,9 +41,12 @@ Friend Module TestEnv
         Next
     End Sub
 
-    ''' <summary>Starts the program's main window on the data folder as it is.</summary>
+    ''' <summary>
+    ''' Starts the program's main window on the data folder as it is: the default instance, which
+    ''' My.Application makes the main form and some windows call back.
+    ''' </summary>
     Public Function StartProgram() As Start
-        Dim s As New Start()
+        Dim s As Start = Forms.Start
         s.Show()
         Application.DoEvents()
         Return s
