@@ -16,24 +16,6 @@ Public Class EditDriversTests
         End Using
     End Function
 
-    ''' <summary>
-    ''' Clicks the button and answers the file dialog it opens with path: a timer types the path into
-    ''' the dialog's file name box (its editable ComboBox) and clicks Open. EditTeamsTests uses it too.
-    ''' </summary>
-    Friend Shared Sub ChooseFile(ByVal path As String, ByVal button As Button)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                   t.Stop()
-                                   d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                                   CType(d.AcceptButton, Button).PerformClick()
-                               Next
-                           End Sub
-        t.Start()
-        button.PerformClick()
-        t.Dispose()
-    End Sub
-
     <Fact>
     Public Sub NewDriverIsSavedInSeriesAndDataFile()
         Dim s As Start = StartWithTestSeries()

@@ -77,7 +77,7 @@ Public Class EditTeamsTests
         Dim s As Start = StartWithTestSeries()
         Dim f As Frame_EditAllTeams = OpenEditor(s)
         f.ListBox1.SelectedItem = "Blau Motorsport"
-        EditDriversTests.ChooseFile(Path.Combine(DataDir, "images", "system", "cars.jpg"), f.Button5)
+        ChooseFile(Path.Combine(DataDir, "images", "system", "cars.jpg"), f.Button5)
         Dim picture As String = Path.Combine(DataDir, "Testserie", "images", "teams", "1.jpg")
         Assert.True(File.Exists(picture))
         Assert.True(f.Button1.Enabled)

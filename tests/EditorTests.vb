@@ -1,25 +1,6 @@
 ''' <summary>Issue 3: export and the editors already in src/, run on the imported test series.</summary>
 Public Class EditorTests
 
-    ''' <summary>
-    ''' Answers the next file dialog: types fileName into its file name box and clicks its
-    ''' Save/Open button. A file dialog is modal, so a timer started before the click finds it.
-    ''' </summary>
-    Private Shared Sub AnswerFileDialog(ByVal fileName As String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType.Name = "DialogForm" AndAlso o.Visible)
-                If f Is Nothing Then Return
-                timer.Dispose()
-                Dim nameBox As ComboBox = f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType Is GetType(ComboBox)) _
-                    .OrderBy(Function(c) c.Top).First()
-                nameBox.Text = fileName
-                f.Controls.OfType(Of Button)().First(Function(k) k.Visible AndAlso k.Top = nameBox.Top).PerformClick()
-            End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>The text box beside the label showing name on a panel of the points editor.</summary>
     Private Shared Function PointsBox(ByVal panel As Panel, ByVal name As String) As TextBox
         Dim label As Control = panel.Controls.OfType(Of Label)().Single(Function(l) l.Text = name)
@@ -35,8 +16,7 @@ Public Class EditorTests
         s.RennserieExportierenToolStripMenuItem1.PerformClick()
         Assert.Equal("Testserie", Forms.Frame_Edit_Export.ComboBox1.SelectedItem)
         Using boxes As New MessageBoxes()
-            AnswerFileDialog(target)
-            Forms.Frame_Edit_Export.Button1.PerformClick()
+            ChooseFile(target, Forms.Frame_Edit_Export.Button1)
             Assert.Equal({"Daten wurden erfolgreich exportiert"}, boxes.Texts)
         End Using
         Assert.Equal(saved, File.ReadAllText(target))
@@ -44,8 +24,7 @@ Public Class EditorTests
         s.Close()
         s = AcceptedStart()
         Using boxes As New MessageBoxes()
-            AnswerFileDialog(target)
-            s.RennserieImportierenToolStripMenuItem1.PerformClick()
+            ChooseFile(target, s.RennserieImportierenToolStripMenuItem1)
             Assert.Equal({"Daten wurden erfolgreich importiert"}, boxes.Texts)
         End Using
         Assert.Equal("Testserie", s.TabControl1.TabPages(0).Text)

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Issue 10: Bearbeiten → Datenbank bearbeiten → Länder (Frame_EditLaenderliste).</summary>
 Public Class NationsTests
 
@@ -11,23 +9,6 @@ Public Class NationsTests
     Private Function NationsInInitIni() As String()
         Dim lines = DataFile("init.ini").Split({vbCrLf, vbLf}, StringSplitOptions.None)
         Return lines.SkipWhile(Function(l) l <> "#Nations").Skip(1).TakeWhile(Function(l) l <> "!Nations").ToArray()
-    End Function
-
-    ''' <summary>Answers the next file dialog (Mono's) with the given file, as a user types it and clicks Open.</summary>
-    Private Function ChooseFile(ByVal file As String) As Timer
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType.Name = "DialogForm" AndAlso f.Visible Then
-                                       t.Stop()
-                                       Dim owner = f.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                       CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), ComboBox).Text = file
-                                       CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), Button).PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
     End Function
 
     <Fact>
@@ -71,9 +52,7 @@ Public Class NationsTests
         Dim flag As String = Path.Combine(DataDir, "images", "Italien.jpg")
         f.ListBox1.SelectedItem = "Italien"
         Assert.False(f.Button4.Enabled)
-        Using ChooseFile(Path.Combine(DataDir, "images", "system", "driver.jpg"))
-            f.Button3.PerformClick()
-        End Using
+        ChooseFile(Path.Combine(DataDir, "images", "system", "driver.jpg"), f.Button3)
         Assert.True(File.Exists(flag))
         Assert.True(f.Button4.Enabled)
         Using boxes As New MessageBoxes(DialogResult.Yes)

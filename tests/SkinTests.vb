@@ -3,12 +3,7 @@ Public Class SkinTests
 
     <Fact>
     Public Sub NewSkinSavedAndAssignedShowsOnSeriesTab()
-        StartWithTestSeries().Close()
-        ' Skins Rennserien zuordnen rebuilds the main window's default instance, as the program's
-        ' main form is.
-        Dim s As Start = Forms.Start
-        s.Show()
-        Application.DoEvents()
+        Dim s As Start = StartWithTestSeries()
         Dim f As Frame_EditSkins = NewSkin(s, "Rot")
         ChooseFile(Picture(Path.Combine(Path.GetTempPath, "SkinTests", "bg.jpg"), 500, 321), f.Button27)
         ChooseFile(Picture(Path.Combine(Path.GetTempPath, "SkinTests", "saison.jpg"), 120, 30), f.Button7)
@@ -105,30 +100,5 @@ Public Class SkinTests
             bmp.Save(datei, Imaging.ImageFormat.Jpeg)
         End Using
         Return datei
-    End Function
-
-    ''' <summary>
-    ''' Clicks a Bild laden button and answers its OpenFileDialog (modal) with the file: a timer
-    ''' finds the dialog's window, types the path into its file name box and presses its open button.
-    ''' </summary>
-    Private Sub ChooseFile(ByVal datei As String, ByVal knopf As Button)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.GetType.Name = "DialogForm" AndAlso f.Visible Then
-                        timer.Stop()
-                        AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = datei
-                        CType(f.AcceptButton, Button).PerformClick()
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        knopf.PerformClick()
-        timer.Dispose()
-    End Sub
-
-    Private Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(k) {k}.Concat(AllControls(k)))
     End Function
 End Class

@@ -77,6 +77,25 @@ Friend Module TestEnv
         Return StartProgram()
     End Function
 
+    ''' <summary>
+    ''' Clicks the button or menu item and answers the file dialog it opens with path, as a user
+    ''' types it: a timer finds the dialog's window (modal), types the path into its file name box
+    ''' and presses its Open or Save button.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal path As String, ByVal clickable As Object)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType.Name = "DialogForm" AndAlso x.Visible).ToList()
+                                   t.Stop()
+                                   d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                   CType(d.AcceptButton, Button).PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        clickable.PerformClick()
+        t.Dispose()
+    End Sub
+
     ''' <summary>The database the running main window works on.</summary>
     Public Function DbOf(ByVal s As Start) As Database
         Return CType(GetType(Start).GetField("db", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(s), Database)
