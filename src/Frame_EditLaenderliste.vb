@@ -1,4 +1,3 @@
-Imports System.IO
 Public Class Frame_EditLaenderliste
     'Globale Variablen
     Private database As Database

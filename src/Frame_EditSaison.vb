@@ -1,4 +1,3 @@
-Imports System.Globalization
 Public Class Frame_EditSaison
     'Globale Variablen
     Private database As Database
