@@ -6,6 +6,7 @@ gcc -shared -fPIC -O2 -o "$root/stubs/winpath/libwinpath.so" "$root/stubs/winpat
 dotnet build "$root/src/RacingDB.vbproj" -nologo -v q
 # The update window reaches its server through http_proxy: the stand-in update server (README).
 export MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so" http_proxy=http://127.0.0.1:8089
+export FONTCONFIG_FILE="$root/stubs/fonts/fonts.conf"
 if [ -n "$DISPLAY" ]; then
     mono "$root/src/bin/Debug/net48/RacingDB.exe"
 else
