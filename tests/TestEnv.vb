@@ -85,8 +85,9 @@ Friend Module TestEnv
     Public Sub ChooseFile(ByVal path As String, ByVal clickable As Object)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
+                               ' Tried again at each tick while the dialog is open: a click that comes before the
+                               ' dialog can take it is lost.
                                For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType.Name = "DialogForm" AndAlso x.Visible).ToList()
-                                   t.Stop()
                                    d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                                    CType(d.AcceptButton, Button).PerformClick()
                                Next
