@@ -5,7 +5,8 @@ root=$(cd "$(dirname "$0")" && pwd)
 gcc -shared -fPIC -O2 -o "$root/stubs/winpath/libwinpath.so" "$root/stubs/winpath/winpath.c" -ldl
 dotnet build "$root/src/RacingDB.vbproj" -nologo -v q
 # The update window reaches its server through http_proxy: the stand-in update server (README).
-export MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so" http_proxy=http://127.0.0.1:8089
+# LANG: the German culture of its users, in which the program reads and writes dates and numbers.
+export LANG=de_DE.UTF-8 MONO_IOMAP=all LD_PRELOAD="$root/stubs/winpath/libwinpath.so" http_proxy=http://127.0.0.1:8089
 export FONTCONFIG_FILE="$root/stubs/fonts/fonts.conf"
 if [ -n "$DISPLAY" ]; then
     mono "$root/src/bin/Debug/net48/RacingDB.exe"

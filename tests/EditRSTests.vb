@@ -53,12 +53,16 @@ Public Class EditRSTests
         Dim f As Frame_Edit_RS = Forms.Frame_Edit_RS
         Assert.Equal("Testserie", f.TextBox1.Text)
         f.TextBox2.Lines = {"25", "18", "15"}
-        f.TextBox6.Text = "2"
+        ' Issue 18: a decimal as the German user types it.
+        f.TextBox6.Text = "0,5"
         f.Button1.PerformClick()
+        Assert.Contains("Fastest1=0,5", DataFile(Path.Combine("Testserie", "data.xrdb")))
         Dim rs As RaceSerie = ReadAgain().getRaceSerie(0)
         Assert.Equal({25.0, 18, 15}, rs.getPoints1)
-        Assert.Equal(2.0, rs.getPointsF1)
+        Assert.Equal(0.5, rs.getPointsF1)
         Assert.Equal({5.0, 4, 3, 2, 1}, rs.getPoints2)
+        s.RennserieBearbeitenToolStripMenuItem1.PerformClick()
+        Assert.Equal("0,5", f.TextBox6.Text)
         s.Close()
     End Sub
 

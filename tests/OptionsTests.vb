@@ -27,10 +27,10 @@ Public Class OptionsTests
         Application.DoEvents()
         Dim f As Frame_EditOptions = Forms.Frame_EditOptions
         Assert.Equal(CStr(1.0), f.TextBox1.Text)
-        f.TextBox1.Text = CStr(0.8)
+        f.TextBox1.Text = "0,8"
         Assert.Contains("Optionen erfolgreich gespeichert", Save(f))
         Assert.Equal(0.8, s.Opacity, 2)
-        Assert.Contains("#Opacity" & Environment.NewLine & CStr(0.8), DataFile("init.ini"))
+        Assert.Contains("#Opacity" & Environment.NewLine & "0,8", DataFile("init.ini"))
         Assert.Equal(0.8, CDbl(ReadAgain().getTools.getOpacity))
         s.Close()
     End Sub

@@ -25,6 +25,21 @@ Public Class StartTests
         s.Close()
     End Sub
 
+    ''' <summary>Issue 18: a coming race whose day is above 12, imported in a series file.</summary>
+    <Fact>
+    Public Sub ComingRaceAfterThe12thIsListed()
+        Dim race As New Date(Date.Today.Year + 1, 1, 16)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "RacingDB-Kalender.xrdb")
+        IO.File.WriteAllText(file, IO.File.ReadAllText(TestData("Testserie.xrdb")).Replace("06.03.2030", race.ToString("dd.MM.yyyy")))
+        Dim s As Start = AcceptedStart()
+        Using boxes As New MessageBoxes()
+            ChooseFile(file, s.RennserieImportierenToolStripMenuItem1)
+        End Using
+        Assert.Equal(race.ToString("dd.MM.yyyy"), s.Panel1.Controls(0).Text)
+        Assert.Contains(race, s.MonthCalendar1.BoldedDates)
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub FlushBeforeAcceptanceKeepsTerms()
         ResetData()
