@@ -463,8 +463,10 @@ Public Class Frame_Update
                     If chk = True Then ' Updates importieren , falls bisher noch nichts schief ging
                         fails = fails + vbNewLine + orderedUpdateFiles(i).getName
                         chk = database.importSerie(database.getTools.getUpdatePfad() & orderedUpdateFiles(i).getFileName & ".xrdb", False)
-                        Dim pos As Integer = database.getRaceSerieNrByName(orderedUpdateFiles(i).getName)
-                        database.getRaceSerie(pos).setLastUpdated(orderedUpdateFiles(i).getDate)
+                        If chk = True Then ' nur eine importierte Serie bekommt das Datum des Updates
+                            Dim pos As Integer = database.getRaceSerieNrByName(orderedUpdateFiles(i).getName)
+                            database.getRaceSerie(pos).setLastUpdated(orderedUpdateFiles(i).getDate)
+                        End If
                     Else
                         MsgBox("Fehler beim importieren der " & orderedUpdateFiles(i).getName)
                     End If

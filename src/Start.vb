@@ -121,6 +121,9 @@ Public Class Start
         ' The calendar is set up first because it also decides the form width.
         checkAndShowCalendar()
         Me.Opacity = db.getTools.getOpacity
+        ' When the focus is on a tab page, Mono moves it to the TabControl on Clear, which then reads
+        ' a tab from its empty list; a button outside the tabs takes the focus first.
+        If Me.TabControl1.Contains(Me.ActiveControl) Then Me.Button1.Focus()
         Me.TabControl1.Controls.Clear()
         Dim i As Integer
         For i = 0 To db.getNrOfRaceSeries - 1

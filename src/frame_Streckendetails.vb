@@ -134,6 +134,8 @@ Public Class Frame_Streckendetails
 
             Me.tabpages(h) = New TabPage
             Me.tabpages(h).Text = db.getRaceSerie(Me.tabHasRSN(h)).getName()
+            ' Adding the first tab can select it, and refreshHeight then needs its length label.
+            Me.lenthLabel(h) = New Label
 
             Me.TabControl1.Controls.Add(Me.tabpages(h))
 
@@ -183,7 +185,6 @@ Public Class Frame_Streckendetails
             End With
             Me.tabpages(h).Controls.Add(Me.trackImage(h))
 
-            Me.lenthLabel(h) = New Label
             Me.groupMostWinner(h) = New GroupBox
             With Me.groupMostWinner(h)
                 If Me.showLength(h) Then

@@ -32,6 +32,23 @@ Public Class EditorTests
         s.Close()
     End Sub
 
+    ''' <summary>Issue 19: the tabs are rebuilt by an import while a tab's button has the focus.</summary>
+    <Fact>
+    Public Sub ImportAfterTabButtonRebuildsTabs()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "RacingDB-Zweitserie.xrdb")
+        IO.File.WriteAllText(file, IO.File.ReadAllText(TestData("Testserie.xrdb")).Replace("Testserie", "Zweitserie"))
+        Dim s As Start = StartWithTestSeries()
+        Dim button As Button = s.TabControl1.TabPages(0).Controls(0).Controls.Cast(Of Button)().First(Function(b) b.Text = "Alle Fahrer")
+        button.Focus()
+        button.PerformClick()
+        Using boxes As New MessageBoxes()
+            ChooseFile(file, s.RennserieImportierenToolStripMenuItem1)
+            Assert.Equal({"Daten wurden erfolgreich importiert"}, boxes.Texts)
+        End Using
+        Assert.Equal({"Testserie", "Zweitserie"}, s.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text))
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub EditAllTracksKeepsNewAndRenamedTrack()
         Dim s As Start = StartWithTestSeries()

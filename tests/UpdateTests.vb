@@ -46,6 +46,37 @@ Public Class UpdateTests
         End Try
     End Sub
 
+    ''' <summary>Issue 19: a new series whose file does not load is reported and not taken in.</summary>
+    <Fact>
+    Public Sub BrokenSeriesIsReportedAndNothingChanges()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "RacingDB-Updateserver")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        CopyDir(Path.Combine(Path.GetDirectoryName(GetType(UpdateServer.Server).Assembly.Location), "updates"), Path.Combine(folder, "updates"))
+        Dim broken As String = Path.Combine(folder, "updates", "nachwuchs.xrdb")
+        File.WriteAllText(broken, File.ReadAllText(broken).Replace("Points=18", "Points=abc"))
+        Dim server As New UpdateServer.Server(folder, 0)
+        server.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", server.Port)
+        Try
+            Dim s As Start = StartWithTestSeries()
+            s.Button2.PerformClick()
+            Dim f As Frame_Update = Forms.Frame_Update
+            f.Button1.PerformClick()
+            f.CheckedListBox1.SetItemChecked(0, False)
+            f.CheckedListBox1.SetItemChecked(1, True)
+            Using boxes As New MessageBoxes()
+                f.Button2.PerformClick()
+                Assert.Equal({"Fehler beim Laden der Rennserie: Nachwuchs Cup"}, boxes.Texts)
+            End Using
+            Assert.True(f.Visible)
+            Assert.Equal({"Testserie"}, s.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text))
+            Assert.Equal(1, DbOf(s).getNrOfRaceSeries)
+            Assert.Equal("01.01.2026", ReadAgain().getRaceSerie(0).getLastUpdated)
+        Finally
+            server.Stop()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SearchWithServerStoppedReportsConnectionError()
         StartServer().Stop()

@@ -224,5 +224,9 @@ Public Class ViewTests
         Assert.Equal({"1)", "Max Muster", "3 Poles"}, TextsOf(Find(Of GroupBox)(f, "Meiste Poles")))
         Assert.Equal({"1)", "Luca Rossi", "3 x"}, TextsOf(Find(Of GroupBox)(f, "Meiste Schnellste Runden")))
         Assert.Contains("Rundenlänge: 5 km", TextsOf(f))
+        ' Issue 19: a second track while the details are open.
+        ClickOn(Find(Of Label)(Forms.Frame_Strecken, "Belgien / Spa"))
+        Assert.Equal("Spa GP", f.Text)
+        Assert.Contains("Rundenlänge: 7 km", TextsOf(f))
     End Sub
 End Class
