@@ -52,12 +52,10 @@ Public Class Database
     Public Function getAllSkins() As String()
         Dim Folders() As String
         Dim location As String = getTools.pfad & "images\skins\"
-        Dim folder() As String
         Folders = Directory.GetDirectories(location)
 
         For i = 0 To Folders.Length - 1
-            folder = Folders(i).Split("\")
-            Folders(i) = folder(folder.Length - 1)
+            Folders(i) = Path.GetFileName(Folders(i))
         Next
 
         Return Folders

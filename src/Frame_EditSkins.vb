@@ -68,12 +68,10 @@ Partial Public Class Frame_EditSkins
         allSkins = Directory.GetDirectories(skinpfad)
         ListBox1.Items.Clear()
         'das obere weglassen
-        Dim t() As String
         For i = 0 To allSkins.Length - 1
             ' Only the last path segment is kept. For example, "C:\app\images\skins\Classic"
             ' becomes "Classic".
-            t = allSkins(i).Split("\")
-            allSkins(i) = t(t.Length - 1)
+            allSkins(i) = Path.GetFileName(allSkins(i))
             ListBox1.Items.Add(allSkins(i))
         Next
 
@@ -335,7 +333,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -372,7 +370,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -406,7 +404,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -439,7 +437,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -472,7 +470,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -506,7 +504,7 @@ Partial Public Class Frame_EditSkins
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
-                        .Image = Image.FromStream(ms)
+                        .Image = New Bitmap(Image.FromStream(ms))
                         fs.Dispose()
                         fs.Close()
                         binreader.Close()
@@ -539,7 +537,7 @@ Partial Public Class Frame_EditSkins
                     Dim ms As MemoryStream = New MemoryStream()
                     ms.Write(bytImg, 0, bytImg.Length)
                     ms.Position = 0
-                    PictureBox1.Image = Image.FromStream(ms)
+                    PictureBox1.Image = New Bitmap(Image.FromStream(ms))
                     fs.Dispose()
                     fs.Close()
                     binreader.Close()
@@ -768,7 +766,7 @@ Partial Public Class Frame_EditSkins
         Dim ms As MemoryStream = New MemoryStream()
         ms.Write(bytImg, 0, bytImg.Length)
         ms.Position = 0
-        readImage = Image.FromStream(ms)
+        readImage = New Bitmap(Image.FromStream(ms))
         fs.Dispose()
         fs.Close()
         binreader.Close()

@@ -158,7 +158,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Dispose()
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
@@ -187,7 +187,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 End If
@@ -247,7 +247,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else
@@ -288,7 +288,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else
@@ -326,7 +326,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else
@@ -364,7 +364,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else
@@ -401,7 +401,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else
@@ -439,7 +439,7 @@ Public Class Start
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = Image.FromStream(memHinweisImage)
+                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
                     fsHinweisImage.Close()
                     rdrHinweisImage.Close()
                 Else

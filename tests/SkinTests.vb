@@ -17,11 +17,14 @@ Public Class SkinTests
         End Using
 
         s.SkinsZuRennserienZuordnenToolStripMenuItem.PerformClick()
-        ' Item 0 is "default", item 1 the only skin.
-        Forms.Frame_EditSkinsToRS.Panel1.Controls.OfType(Of ComboBox).Single.SelectedIndex = 1
+        ' Item 0 is "default", item 1 the only skin, by its folder's name (issue 20).
+        Dim combo As ComboBox = Forms.Frame_EditSkinsToRS.Panel1.Controls.OfType(Of ComboBox).Single
+        Assert.Equal({"default", "Rot"}, combo.Items.Cast(Of String))
+        combo.SelectedIndex = 1
         Using boxes As New MessageBoxes()
             Forms.Frame_EditSkinsToRS.Button2.PerformClick()
         End Using
+        Assert.Contains("Skin=Rot" & Environment.NewLine, DataFile("init.ini"))
         Dim bg As PictureBox = s.TabControl1.TabPages(0).Controls.OfType(Of PictureBox).Single
         Assert.Equal(New Size(500, 321), bg.Image.Size)
         Dim pictured As Button = bg.Controls.OfType(Of Button).Single(Function(b) b.Image IsNot Nothing)
@@ -57,6 +60,23 @@ Public Class SkinTests
         End Using
         Assert.True(File.Exists(Path.Combine(ordner, "titel.jpg")))
         Assert.True(File.Exists(Path.Combine(ordner, "Teams.jpg")))
+        s.Close()
+    End Sub
+
+    ''' <summary>Issue 20: a skin read from its folder is listed by name, and a second of that name is refused.</summary>
+    <Fact>
+    Public Sub SkinOfExistingNameIsRefused()
+        Dim s As Start = AcceptedStart()
+        Directory.CreateDirectory(Path.Combine(DataDir, "images", "skins", "Rot"))
+        s.SkinsBearbeitenToolStripMenuItem.PerformClick()
+        Dim f As Frame_EditSkins = Forms.Frame_EditSkins
+        Assert.Equal({"Rot"}, f.ListBox1.Items.Cast(Of String))
+        f.TextBox13.Text = "Rot"
+        Using boxes As New MessageBoxes()
+            f.Button25.PerformClick()
+            Assert.Equal({"Es existiert bereits ein Skin mit diesem Namen"}, boxes.Texts)
+        End Using
+        Assert.Equal(1, f.ListBox1.Items.Count)
         s.Close()
     End Sub
 
