@@ -148,8 +148,7 @@ Public Class Frame_EditAllTracks
             searchNr = i
             ListBox1.SelectedIndex = i - 1
             loadTrack()
-        End If
-        If stopp Then
+        ElseIf stopp Then
             searchNr = i
             MsgBox("Keine weitere Rennstrecke gefunden")
         End If

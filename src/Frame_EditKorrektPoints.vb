@@ -160,13 +160,14 @@ Public Class Frame_EditKorrektPoints
             Call saveToDatabase()
             Call database.getRaceSerie(rsn).getSaison(aktSaison).sortActiveDrivers()
             Call database.getRaceSerie(rsn).getSaison(aktSaison).sortActiveTeams()
-            Call database.getRaceSerie(rsn).sortDrivers()
-            Call database.getRaceSerie(rsn).sortTeams()
             ' The champion is only recomputed for finished seasons, after the totals are updated
-            ' and the lists re-sorted.
+            ' and the season's lists re-sorted; the series' lists are sorted after it, since a
+            ' title can have moved.
             If (database.getRaceSerie(rsn).getSaison(aktSaison).isFinished() = True) Then
                 Call database.getRaceSerie(rsn).loadChampion(aktSaison)
             End If
+            Call database.getRaceSerie(rsn).sortDrivers()
+            Call database.getRaceSerie(rsn).sortTeams()
             database.flush()
             ' Reloading is required because sorting reorders the active lists, and the text boxes
             ' match those lists by index.

@@ -124,12 +124,13 @@ Public Class Frame_EditRemovePoints
             End If
             Call database.getRaceSerie(rsn).getSaison(aktSaison).sortActiveDrivers()
             Call database.getRaceSerie(rsn).getSaison(aktSaison).sortActiveTeams()
-            Call database.getRaceSerie(rsn).sortDrivers()
-            Call database.getRaceSerie(rsn).sortTeams()
-            ' The leader of a finished season after the deduction becomes its champion.
+            ' The leader of a finished season after the deduction becomes its champion; the
+            ' series' lists are sorted after that, since a title can have moved.
             If (database.getRaceSerie(rsn).getSaison(aktSaison).isFinished() = True) Then
                 Call database.getRaceSerie(rsn).loadChampion(aktSaison)
             End If
+            Call database.getRaceSerie(rsn).sortDrivers()
+            Call database.getRaceSerie(rsn).sortTeams()
             database.flush()
             Call loadSaison(aktSaison)
             MsgBox("Punkte wurden erfolgreich abgezogen!")

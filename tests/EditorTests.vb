@@ -74,6 +74,24 @@ Public Class EditorTests
         Assert.Equal(6.0, serie.getTrack(1).getLength)
     End Sub
 
+    ''' <summary>Issue 21: a hit on the last track tested is selected with no message.</summary>
+    <Fact>
+    Public Sub TrackSearchHitOnLastTestedTrack()
+        Dim s As Start = StartWithTestSeries()
+        s.StreckenlisteToolStripMenuItem1.PerformClick()
+        Dim f As Frame_EditAllTracks = Forms.Frame_EditAllTracks
+        f.TextBox1.Text = "spa"
+        Using boxes As New MessageBoxes()
+            f.Button2.PerformClick()
+            Assert.Equal("Spa", f.ListBox1.SelectedItem)
+            Assert.Empty(boxes.Texts)
+            f.TextBox1.Text = "see"
+            f.Button2.PerformClick()
+            Assert.Equal({"Keine weitere Rennstrecke gefunden"}, boxes.Texts)
+        End Using
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub KorrektPointsMoveCareerTotalsByDifference()
         Dim s As Start = StartWithTestSeries()
@@ -98,6 +116,24 @@ Public Class EditorTests
         Assert.Equal(28.0, saison.getActiveDrivers().Take(saison.getNrOfDrivers).Single(Function(d) d.getDriverID = 0).getPoints)
     End Sub
 
+    ''' <summary>Issue 21: the title a correction moves counts in the series' order by titles.</summary>
+    <Fact>
+    Public Sub KorrektPointsNewChampionMovesUpInOrderByTitles()
+        Dim s As Start = StartWithTestSeries()
+        s.PunktekorrekturToolStripMenuItem1.PerformClick()
+        Dim f As Frame_EditKorrektPoints = Forms.Frame_EditKorrektPoints
+        f.Button1.PerformClick()
+        f.Button1.PerformClick()
+        Assert.Equal("2025", f.TextBox1.Text)
+        PointsBox(f.Panel1, "Max Muster").Text = "15"
+        Using boxes As New MessageBoxes()
+            f.Button6.PerformClick()
+        End Using
+        Dim rs As RaceSerie = ReadAgain().getRaceSerie(0)
+        Assert.Equal({"Rossi", "Muster"}, {0, 1}.Select(Function(i) rs.getDriverAt(i).getPostName))
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub SkinsToRSStoresSkinAndMovesButtons()
         Dim s As Start = StartWithTestSeries()
@@ -108,8 +144,7 @@ Public Class EditorTests
         s.SkinsZuRennserienZuordnenToolStripMenuItem.PerformClick()
         Dim f As Frame_EditSkinsToRS = Forms.Frame_EditSkinsToRS
         Dim combo As ComboBox = f.Panel1.Controls.OfType(Of ComboBox)().Single()
-        ' Mono's GetDirectories gives "skins\/Blau", so the name keeps a leading "/" here.
-        Assert.Equal({"default", "Blau"}, combo.Items.Cast(Of String)().Select(Function(n) n.TrimStart("/"c)))
+        Assert.Equal({"default", "Blau"}, combo.Items.Cast(Of String)())
         Assert.Equal("default", combo.SelectedItem)
         combo.SelectedIndex = 1
         Using boxes As New MessageBoxes()
@@ -119,6 +154,6 @@ Public Class EditorTests
         Dim strecken As Control = s.TabControl1.TabPages(0).Controls(0).Controls.Cast(Of Control)().Single(Function(b) b.Text = "Strecken")
         Assert.Equal(New Point(10, 20), strecken.Location)
         s.Close()
-        Assert.EndsWith("Blau", ReadAgain().getRaceSerie(0).getSkin)
+        Assert.Equal("Blau", ReadAgain().getRaceSerie(0).getSkin)
     End Sub
 End Class

@@ -19,6 +19,20 @@ Public Class RemovePointsTests
         s.Close()
     End Sub
 
+    ''' <summary>Issue 21: the title the deduction moves counts in the series' order by titles.</summary>
+    <Fact>
+    Public Sub NewChampionMovesUpInOrderByTitles()
+        Dim s As Start = StartWithTestSeries()
+        Dim f As Frame_EditRemovePoints = OpenSeason(s, 2, "2025")
+        f.ListBox1.SelectedItem = "Max Muster (22)"
+        f.TextBox2.Text = "7"
+        Deduct(f)
+        For Each rs In {DbOf(s).getRaceSerie(0), ReadAgain().getRaceSerie(0)}
+            Assert.Equal({"Rossi", "Muster"}, {0, 1}.Select(Function(i) rs.getDriverAt(i).getPostName))
+        Next
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub TeamDeductionLowersSeasonAndCareer()
         Dim s As Start = StartWithTestSeries()
