@@ -49,13 +49,24 @@ Public Class Frame_AllDrivers
         aktRSN = rsn
         ' Every call rebuilds all tabs from the database, so repeated init calls do not stack
         ' tabs.
+        ' When the focus is on a tab page, Mono moves it to the TabControl as the page goes, which
+        ' then reads a tab from its empty list; so the TabControl itself takes the focus first.
+        If TabControl1.Contains(ActiveControl) Then TabControl1.Select()
+        ' The old pages are never added again.
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
         Me.Opacity = database.getTools().getOpacity()
         Me.BringToFront()
-        loadAllTabs()
+        loadAllTabs(rsn)
     End Sub
 
-    Private Sub loadAllTabs()
+    ''' <summary>
+    ''' Builds the tabs and opens the one of series startRSN. Adding the first tab selects it, and
+    ''' the tab change handler then sets aktRSN to 0, so the series is passed on here.
+    ''' </summary>
+    Private Sub loadAllTabs(ByVal startRSN As Integer)
 
         ' All per-series arrays are sized to the current number of series, indexed by the series
         ' number rsn.
@@ -210,13 +221,16 @@ Public Class Frame_AllDrivers
             End If
         Next
         ' Open the tab of the series passed to init.
-        TabControl1.SelectedIndex = aktRSN
+        TabControl1.SelectedIndex = startRSN
     End Sub
 
     Private Sub loadPanel(ByVal rsn As Integer)
 
 
         ' The grid is rebuilt on every call, after each search or filter as well as on first load.
+        For Each c As Control In panel(rsn).Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         panel(rsn).Controls.Clear()
         ' Row 0 of each grid is the header and rows 1 to 20 are the driver lines, so the second
         ' dimension is 20.
@@ -546,11 +560,11 @@ Public Class Frame_AllDrivers
 
                 If searchClear(rsn) Is s Then
                     ' Moving the combo box back to index 0 raises SelectedIndexChanged, which
-                    ' calls searchNation with an empty string and restores the full list. The
-                    ' event fires only if another nation was selected.
+                    ' calls searchNation with an empty string. The event fires only if another
+                    ' nation was selected, so searchNation restores the full list here as well.
                     laenderListe(rsn).SelectedIndex = 0
                     searchBox(rsn).Text = ""
-                    loadPanel(rsn)
+                    searchNation("")
                 End If
 
                 If laenderButton(rsn) Is s Then
@@ -601,11 +615,12 @@ Public Class Frame_AllDrivers
 
         For rsn As Integer = 0 To database.getNrOfRaceSeries() - 1
             For i As Integer = 1 To 20
-                If Lname(rsn, i) Is lab Then
+                ' Rows past displayLength are empty and open nothing.
+                If Lname(rsn, i) Is lab And (racePage(rsn) * 20) + i - 1 < displayLength(rsn) Then
                     Frame_Fahrerdetails.Show()
-                    ' The driver ID is found again by the name shown in the label, not taken from
-                    ' display.
-                    Dim driverID As Integer = database.getRaceSerie(rsn).getDriverID(Lname(rsn, i).Text)
+                    ' The driver ID is taken from display at the row's place, so drivers of the
+                    ' same name are told apart.
+                    Dim driverID As Integer = display(rsn, i - 1 + (20 * racePage(rsn)))
                     Frame_Fahrerdetails.init(database, driverID, rsn)
                 End If
             Next
@@ -633,6 +648,9 @@ Public Class Frame_AllDrivers
 
     Private Sub repaintPf(ByVal rsn As Integer)
         Dim pfad As String = database.getTools().pfad() & "images\system\"
+        ' The arrow images are loaded anew on each call; the old ones are used nowhere else.
+        If pfback(rsn).Image IsNot Nothing Then pfback(rsn).Image.Dispose()
+        If pfvor(rsn).Image IsNot Nothing Then pfvor(rsn).Image.Dispose()
 
         If racePage(rsn) = 0 Then
             ' Image.FromFile raises an exception if an arrow image is missing. Unlike the flags,
@@ -643,8 +661,8 @@ Public Class Frame_AllDrivers
         End If
 
         ' The forward arrow is greyed when the current page reaches the end, e.g. 45 drivers on
-        ' page 2: 60 > 45.
-        If (racePage(rsn) * 20) + 20 > displayLength(rsn) Then
+        ' page 2: 60 > 45, or 40 drivers on page 1: 40 = 40.
+        If (racePage(rsn) * 20) + 20 >= displayLength(rsn) Then
             pfvor(rsn).Image = System.Drawing.Image.FromFile(pfad & "pfrechts2.gif")
         Else
             pfvor(rsn).Image = System.Drawing.Image.FromFile(pfad & "pfrechts.gif")

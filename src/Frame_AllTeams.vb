@@ -39,13 +39,23 @@ Public Class Frame_AllTeams
         aktRSN = rsn
 
         ' Cleared first so calling init again rebuilds the tabs instead of adding a second set.
+        ' The old pages are never added again. A focus on a tab page goes to the TabControl
+        ' first, as in Frame_AllDrivers.init, or Mono's TabControl reads a tab from its empty list.
+        If TabControl1.Contains(ActiveControl) Then TabControl1.Select()
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
         Me.Opacity = database.getTools.getOpacity
         Me.BringToFront()
-        loadAllTabs()
+        loadAllTabs(rsn)
     End Sub
 
-    Private Sub loadAllTabs()
+    ''' <summary>
+    ''' Builds the tabs and opens the one of series startRSN. Adding the first tab selects it, and
+    ''' the tab change handler then sets aktRSN to 0, so the series is passed on here.
+    ''' </summary>
+    Private Sub loadAllTabs(ByVal startRSN As Integer)
 
         ' Every per-series array gets one slot per series, indexed like the tabs.
         ReDim tabpages(database.getNrOfRaceSeries - 1)
@@ -150,10 +160,13 @@ Public Class Frame_AllTeams
         Next
 
         ' Setting the index raises SelectedIndexChanged, which keeps aktRSN in step.
-        TabControl1.SelectedIndex = aktRSN
+        TabControl1.SelectedIndex = startRSN
     End Sub
 
     Private Sub loadPanel(ByVal rsn As Integer)
+        For Each c As Control In panel(rsn).Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         panel(rsn).Controls.Clear()
         ' Row 0 is the header and rows 1 to 20 the data lines. Preserve keeps the labels already
         ' built for other series.
@@ -370,10 +383,11 @@ Public Class Frame_AllTeams
         Dim Label As Label = sender
         For rsn As Integer = 0 To database.getNrOfRaceSeries - 1
             For row As Integer = 1 To 20
-                If Lname(rsn, row) Is Label Then
-                    ' Shown before init. The team ID is looked up from the displayed name.
+                ' Rows past displayLength are empty and open nothing.
+                If Lname(rsn, row) Is Label And racePage(rsn) * 20 + row - 1 < displayLength(rsn) Then
+                    ' Shown before init. The team ID is taken from display at the row's place.
                     Frame_Teamdetails.Show()
-                    Dim ID As Integer = database.getRaceSerie(rsn).getTeamID(Lname(rsn, row).Text)
+                    Dim ID As Integer = display(rsn, row - 1 + 20 * racePage(rsn))
                     Frame_Teamdetails.init(database, ID, rsn)
                 End If
             Next
@@ -387,6 +401,9 @@ Public Class Frame_AllTeams
 
     Private Sub repaintPf(ByVal rsn As Integer)
         Dim pfad As String = database.getTools.pfad() + "images\system\"
+        ' The arrow images are loaded anew on each call; the old ones are used nowhere else.
+        If pfback(rsn).Image IsNot Nothing Then pfback(rsn).Image.Dispose()
+        If pfvor(rsn).Image IsNot Nothing Then pfvor(rsn).Image.Dispose()
 
         If racePage(rsn) = 0 Then
             pfback(rsn).Image = Image.FromFile(pfad & "pflinks2.gif")
@@ -395,8 +412,8 @@ Public Class Frame_AllTeams
         End If
 
         ' The "2" images mark an arrow with nowhere to go. With 45 entries on page 2, 60 > 45 dims
-        ' the forward arrow.
-        If ((racePage(rsn) * 20) + 20) > displayLength(rsn) Then
+        ' the forward arrow, and so does 40 = 40 with 40 entries on page 1.
+        If ((racePage(rsn) * 20) + 20) >= displayLength(rsn) Then
             pfvor(rsn).Image = Image.FromFile(pfad & "pfrechts2.gif")
         Else
             pfvor(rsn).Image = Image.FromFile(pfad & "pfrechts.gif")

@@ -74,8 +74,14 @@ Public Class Frame_Fahrerdetails
         ReDim driverInfos(driverInfoSize)
 
         ' Without these clears, a repeated init would leave the old tabs and history rows in place
-        ' beside the new ones.
+        ' beside the new ones. The old ones are never added again.
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
+        For Each c As Control In Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Panel1.Controls.Clear()
 
         Me.Text = datenbank.getRaceSerie(rsn).getDriver(did).getName

@@ -45,6 +45,10 @@ Public Class Frame_Laenderwertung
         allNationsLength = nC
         aktRSN = r
 
+        ' The old pages are never added again.
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
 
         ReDim panel(database.getNrOfRaceSeries - 1)

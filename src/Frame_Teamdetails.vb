@@ -59,7 +59,14 @@ Public Class Frame_Teamdetails
 
         ' ListBox und Panels leeren
         ListBox1.Items.Clear()
+        ' The old rows are never added again.
+        For Each c As Control In Me.Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.Panel1.Controls.Clear()
+        For Each c As Control In Me.Panel2.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.Panel2.Controls.Clear()
 
         ' searching through all saisons, if team is in it
@@ -200,6 +207,10 @@ Public Class Frame_Teamdetails
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' The drivers of the year shown before are never added again.
+        For Each c As Control In Me.Panel2.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.Panel2.Controls.Clear()
         ' This runs before the -1 check, so with no selection the title reads just "Fahrer ".
         Me.GroupBox3.Text = "Fahrer " & ListBox1.SelectedItem

@@ -124,11 +124,30 @@ Public Class ViewTests
         Dim f As Frame_AllDrivers = Forms.Frame_AllDrivers
         Assert.Equal({"1)", "Max Muster", "01.02.1995", "Deutschland", "1", "3", "3", "1", "45"}, RowOf(f, "Max Muster"))
         Assert.Equal({"4)", "Tom Schmidt", "12.12.1999", "Deutschland", "0", "0", "0", "1", "29"}, RowOf(f, "Tom Schmidt"))
+        ' Issue 25: a search after a Clear disposes the rows it replaces, and Clear shows all again.
+        ClickButton(f, "Clear")
+        Dim row As Label = Find(Of Label)(f, "Tom Schmidt")
+        f.TabControl1.TabPages(0).Controls.OfType(Of TextBox)().First().Text = "Max"
+        ClickButton(f, "Suchen")
+        Assert.True(row.IsDisposed)
+        ClickButton(f, "Clear")
+        Assert.Equal({"4)", "Tom Schmidt", "12.12.1999", "Deutschland", "0", "0", "0", "1", "29"}, RowOf(f, "Tom Schmidt"))
         ClickButton(f, "Länderwertung")
         Dim l As Frame_Laenderwertung = Forms.Frame_Laenderwertung
         Assert.Equal({"1)", "Deutschland", "1", "3", "3", "2", "74"}, RowOf(l, "Deutschland"))
         Assert.Equal({"2)", "Italien", "1", "2", "2", "3", "47"}, RowOf(l, "Italien"))
         Assert.Equal({"3)", "Frankreich", "0", "1", "1", "1", "33"}, RowOf(l, "Frankreich"))
+        ' Issue 25: Alle Fahrer again while Suchen has the focus, then of a second series.
+        Find(Of Button)(f, "Suchen").Select()
+        ClickButton(s.TabControl1, "Alle Fahrer")
+        s.NeueRennserieToolStripMenuItem1.PerformClick()
+        Forms.Frame_Edit_RS.TextBox1.Text = "Zweitserie"
+        Forms.Frame_Edit_RS.Button1.PerformClick()
+        ClickButton(s.TabControl1, "Alle Fahrer")
+        f = Forms.Frame_AllDrivers
+        s.TabControl1.SelectedIndex = 1
+        ClickButton(s.TabControl1.TabPages(1), "Alle Fahrer")
+        Assert.Equal(1, f.TabControl1.SelectedIndex)
     End Sub
 
     ''' <summary>Frame_AllDrivers passes the index of the last nation, so it must be compared too.</summary>
