@@ -100,9 +100,9 @@ Partial Public Class Frame_EditSkins
         If TextBox13.Text <> "" Then
             Dim gutesMaedel As Boolean = True
             For i = 0 To allSkins.Length - 1
-                ' Both sides are trimmed before they are compared. String.Compare with no options
-                ' is case-sensitive.
-                If String.Compare(allSkins(i).Trim, TextBox13.Text.Trim) = 0 Then
+                ' Both sides are trimmed before they are compared, and the case is ignored, as
+                ' the folder names are.
+                If String.Compare(allSkins(i).Trim, TextBox13.Text.Trim, True) = 0 Then
                     gutesMaedel = False
                 End If
             Next
@@ -314,14 +314,12 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    saisonwertungImg = ofd.FileName
-
                     With Button1
                         Dim fs As FileStream
                         ' The file is copied into a MemoryStream so that the Image does not depend
                         ' on the file. Image.FromStream needs its stream for the image's whole
                         ' lifetime, which is why ms is never closed.
-                        fs = New FileStream(saisonwertungImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
@@ -330,20 +328,20 @@ Partial Public Class Frame_EditSkins
                         ' 1001 elements, and the last one stays 0.
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        saisonwertungImg = ofd.FileName
                         ' The caption is cleared so that it is not drawn over the picture.
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    ' After a failed load the field is "", so the next save deletes this slot's
-                    ' stored picture. The button keeps whatever image it showed before.
-                    saisonwertungImg = ""
+                    ' After a failed load the field and the button keep what they held before,
+                    ' so the next save leaves this slot's stored picture as it was.
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -357,27 +355,26 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    streckenImg = ofd.FileName
                     With Button3
                         Dim fs As FileStream
-                        fs = New FileStream(streckenImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
                         length = fs.Length
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        streckenImg = ofd.FileName
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    streckenImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -391,27 +388,26 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    fahrerImg = ofd.FileName
                     With Button4
                         Dim fs As FileStream
-                        fs = New FileStream(fahrerImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
                         length = fs.Length
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        fahrerImg = ofd.FileName
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    fahrerImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -424,27 +420,26 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    teamsImg = ofd.FileName
                     With Button5
                         Dim fs As FileStream
-                        fs = New FileStream(teamsImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
                         length = fs.Length
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        teamsImg = ofd.FileName
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    teamsImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -457,27 +452,26 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    championsImg = ofd.FileName
                     With Button6
                         Dim fs As FileStream
-                        fs = New FileStream(championsImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
                         length = fs.Length
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        championsImg = ofd.FileName
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    championsImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -491,27 +485,26 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    ergebnisseImg = ofd.FileName
                     With Button2
                         Dim fs As FileStream
-                        fs = New FileStream(ergebnisseImg, FileMode.Open)
+                        fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                         Dim binreader As BinaryReader
                         binreader = New BinaryReader(fs)
                         Dim length As Long
                         length = fs.Length
                         Dim bytImg(length) As Byte
                         binreader.Read(bytImg, 0, length)
+                        fs.Dispose()
+                        fs.Close()
+                        binreader.Close()
                         Dim ms As MemoryStream = New MemoryStream()
                         ms.Write(bytImg, 0, bytImg.Length)
                         ms.Position = 0
                         .Image = New Bitmap(Image.FromStream(ms))
-                        fs.Dispose()
-                        fs.Close()
-                        binreader.Close()
+                        ergebnisseImg = ofd.FileName
                         .Text = ""
                     End With
                 Catch ex As Exception
-                    ergebnisseImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -525,24 +518,23 @@ Partial Public Class Frame_EditSkins
             ofd.DefaultExt = "jpg"
             If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Try
-                    bgImg = ofd.FileName
                     Dim fs As FileStream
-                    fs = New FileStream(bgImg, FileMode.Open)
+                    fs = New FileStream(ofd.FileName, FileMode.Open, FileAccess.Read)
                     Dim binreader As BinaryReader
                     binreader = New BinaryReader(fs)
                     Dim length As Long
                     length = fs.Length
                     Dim bytImg(length) As Byte
                     binreader.Read(bytImg, 0, length)
+                    fs.Dispose()
+                    fs.Close()
+                    binreader.Close()
                     Dim ms As MemoryStream = New MemoryStream()
                     ms.Write(bytImg, 0, bytImg.Length)
                     ms.Position = 0
                     PictureBox1.Image = New Bitmap(Image.FromStream(ms))
-                    fs.Dispose()
-                    fs.Close()
-                    binreader.Close()
+                    bgImg = ofd.FileName
                 Catch ex As Exception
-                    bgImg = ""
                     MsgBox("Fehler beim Laden des Bildes")
                 End Try
             End If
@@ -645,10 +637,9 @@ Partial Public Class Frame_EditSkins
                     ' is needed.
                     File.Delete(pfad & "\pos.ini")
                     Dim dir As New DirectoryInfo(pfad)
-                    ' This delete is not recursive. It throws if the folder still holds any file
-                    ' other than the seven removed above, and by then those seven are already
-                    ' gone.
-                    dir.Delete()
+                    ' The delete is recursive, so any other file the folder still holds goes with
+                    ' it.
+                    dir.Delete(True)
                     ' Entries after the deleted one shift down one place. For example, with 4
                     ' skins and index 1 removed, items 2 and 3 move to 1 and 2.
                     For i = ListBox1.SelectedIndex To allSkins.Length - 2
@@ -713,7 +704,8 @@ Partial Public Class Frame_EditSkins
     ''' its field, puts it into its group's text boxes and moves the preview button there.
     ''' </summary>
     Private Sub readPositions(ByVal datei As String)
-        Dim fileReader As New StreamReader(datei)
+        ' A copy in memory is read, so the file is not left open when a line does not parse.
+        Dim fileReader As New StreamReader(New MemoryStream(File.ReadAllBytes(datei)))
         ' Each label line is skipped. The X line is read before the Y line, because arguments are
         ' evaluated left to right.
         fileReader.ReadLine()
@@ -756,20 +748,20 @@ Partial Public Class Frame_EditSkins
     ''' </summary>
     Private Function readImage(ByVal datei As String) As Image
         Dim fs As FileStream
-        fs = New FileStream(datei, FileMode.Open)
+        fs = New FileStream(datei, FileMode.Open, FileAccess.Read)
         Dim binreader As BinaryReader
         binreader = New BinaryReader(fs)
         Dim length As Long
         length = fs.Length
         Dim bytImg(length) As Byte
         binreader.Read(bytImg, 0, length)
+        fs.Dispose()
+        fs.Close()
+        binreader.Close()
         Dim ms As MemoryStream = New MemoryStream()
         ms.Write(bytImg, 0, bytImg.Length)
         ms.Position = 0
         readImage = New Bitmap(Image.FromStream(ms))
-        fs.Dispose()
-        fs.Close()
-        binreader.Close()
     End Function
 
     ''' <summary>

@@ -28,12 +28,14 @@ Public Class Frame_Nutzungsbedingungen
     End Sub
 
     ''' <summary>
-    ''' Unlike init, this does not set super, which the not-accepted button paths call.
+    ''' Like init, for a caller without the Start window (Frame_About): super is the Start window's
+    ''' default instance, the program's main window, which the not-accepted button paths call.
     ''' </summary>
     Public Sub init2(ByVal datab As Database)
         Me.BringToFront()
         database = datab
         Me.Opacity = database.getTools.getOpacity
+        super = Start
         If Not database.getAcceptTOU Then
             Me.TopMost = True
             Button1.Text = "Akzeptieren"

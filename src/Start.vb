@@ -103,8 +103,9 @@ Public Class Start
 
     ''' <summary>
     ''' Rebuilds every tab from scratch and can run more than once: on load, after accepting the
-    ''' terms and after an import. The old tab pages are removed and the arrays are resized to the
-    ''' current series count. With no series the arrays become empty and no tab is added.
+    ''' terms and after an import. The old tab pages are disposed and removed, and the arrays are
+    ''' resized to the current series count. With no series the arrays become empty and no tab is
+    ''' added.
     ''' </summary>
     Sub initStartframe()
 
@@ -124,6 +125,9 @@ Public Class Start
         ' When the focus is on a tab page, Mono moves it to the TabControl on Clear, which then reads
         ' a tab from its empty list; a button outside the tabs takes the focus first.
         If Me.TabControl1.Contains(Me.ActiveControl) Then Me.Button1.Focus()
+        For Each c As Control In Me.TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.TabControl1.Controls.Clear()
         Dim i As Integer
         For i = 0 To db.getNrOfRaceSeries - 1
@@ -138,7 +142,7 @@ Public Class Start
                 ' alive as long as the Image, so the MemoryStream is not disposed here.
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open)
+                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -150,6 +154,9 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Dispose()
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -159,15 +166,12 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Dispose()
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     ' defaultBG.jpg is opened without an existence check. It must be present
                     ' whenever a skin has no titel.jpg, or FileMode.Open throws.
                     blbImagePath = db.getTools.pfad + "images\system\defaultBG.jpg"
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open)
+                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -179,6 +183,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -188,8 +194,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 End If
 
                 .SetBounds(0, 0, TabControl1.Width, TabControl1.Height)
@@ -200,7 +204,7 @@ Public Class Start
             ' Y for Strecken, then for each of Ergebnisse, Saisonwertung, Fahrer, Teams and
             ' Champions one skipped line followed by X and Y. Lines after the 18th are ignored. A
             ' missing or non-numeric coordinate line makes Integer.Parse throw, and the tab build
-            ' stops there.
+            ' stops there. The reader reads a copy in memory, so the file is not left open then.
             Dim Zeile As String
             Dim fileReader As System.IO.StreamReader
             Dim posIniPath As String
@@ -212,7 +216,7 @@ Public Class Start
                 posIniPath = db.getTools.pfad + "images\system\defaultpos.ini"
             End If
 
-            fileReader = New System.IO.StreamReader(posIniPath)
+            fileReader = New System.IO.StreamReader(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(posIniPath)))
             Zeile = fileReader.ReadLine
 
             'diverse buttons aufrufen
@@ -227,7 +231,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -239,6 +243,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -248,8 +254,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     ' Without a skin image the button falls back to a text caption. The other five
                     ' buttons follow the same rule.
@@ -268,7 +272,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -280,6 +284,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -289,8 +295,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     .Text = "Ergebnisse"
                 End If
@@ -306,7 +310,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -318,6 +322,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -327,8 +333,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     .Text = "Saisonwertung"
                 End If
@@ -344,7 +348,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -356,6 +360,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -365,8 +371,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     .Text = "Alle Fahrer"
                 End If
@@ -381,7 +385,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -393,6 +397,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -402,8 +408,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     .Text = "Alle Teams"
                 End If
@@ -419,7 +423,7 @@ Public Class Start
                 If System.IO.File.Exists(blbImagePath) Then
                     ' Attach a file stream to a file. 
                     Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open)
+                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
                     Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
@@ -431,6 +435,8 @@ Public Class Start
                     ' into it. 
                     Dim bytHinweisImage(bytHinweisImageLength) As Byte
                     rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
+                    fsHinweisImage.Close()
+                    rdrHinweisImage.Close()
 
                     ' Attach the byte array into a memory stream. 
                     Dim memHinweisImage As New System.IO.MemoryStream
@@ -440,8 +446,6 @@ Public Class Start
                     ' Attach the memory stream containing the image 
                     ' to the button. 
                     .Image = New Bitmap(Image.FromStream(memHinweisImage))
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
                 Else
                     .Text = "Alle Meister"
                 End If
@@ -764,6 +768,9 @@ Public Class Start
         ReDim Preserve raceSerie(allCalendarEntrysSize - 1)
         ReDim Preserve racePlace(allCalendarEntrysSize - 1)
 
+        For Each c As Control In Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Panel1.Controls.Clear()
 
         If allCalendarEntrysSize > 0 Then

@@ -53,6 +53,14 @@ Public Class SkinTests
         Assert.Equal("Alle Fahrer", f.Button4.Text)
         Assert.Equal(New Point(7, 8), f.Button4.Location)
         Assert.Equal({"7", "8"}, {f.TextBox10.Text, f.TextBox9.Text})
+        ' Issue 26: a file that is no picture leaves the Teams field as it was.
+        Dim kein As String = Path.Combine(Path.GetTempPath, "SkinTests", "kein.jpg")
+        Directory.CreateDirectory(Path.GetDirectoryName(kein))
+        File.WriteAllText(kein, "kein Bild")
+        Using boxes As New MessageBoxes()
+            ChooseFile(kein, f.Button24)
+            Assert.Equal({"Fehler beim Laden des Bildes"}, boxes.Texts)
+        End Using
         ' The fields hold the paths saveSkin builds, so saving again keeps the pictures.
         Using boxes As New MessageBoxes()
             f.Button29.PerformClick()
@@ -77,6 +85,24 @@ Public Class SkinTests
             Assert.Equal({"Es existiert bereits ein Skin mit diesem Namen"}, boxes.Texts)
         End Using
         Assert.Equal(1, f.ListBox1.Items.Count)
+        s.Close()
+    End Sub
+
+    ''' <summary>Issue 26: Löschen takes the whole folder, also a file that is no part of the skin.</summary>
+    <Fact>
+    Public Sub SkinWithOtherFileIsDeleted()
+        Dim s As Start = AcceptedStart()
+        Dim ordner As String = Path.Combine(DataDir, "images", "skins", "Gelb")
+        Picture(Path.Combine(ordner, "titel.jpg"), 500, 321)
+        File.WriteAllText(Path.Combine(ordner, "notiz.txt"), "x")
+        s.SkinsBearbeitenToolStripMenuItem.PerformClick()
+        Dim f As Frame_EditSkins = Forms.Frame_EditSkins
+        Using boxes As New MessageBoxes(DialogResult.Yes)
+            f.Button28.PerformClick()
+            Assert.Equal({"Möchten Sie diesen Skin wirklich unwiderruflich löschen?", "Skin wurde gelöscht"}, boxes.Texts)
+        End Using
+        Assert.False(Directory.Exists(ordner))
+        Assert.Equal(0, f.ListBox1.Items.Count)
         s.Close()
     End Sub
 

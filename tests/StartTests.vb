@@ -25,6 +25,26 @@ Public Class StartTests
         s.Close()
     End Sub
 
+    ''' <summary>
+    ''' Issue 26: the terms closed with the window's close box, then shown again from the About
+    ''' window (init2) as Start opens it, and accepted there.
+    ''' </summary>
+    <Fact>
+    Public Sub AcceptInTermsFromAboutWindow()
+        ResetData()
+        Dim s As Start = StartProgram()
+        Forms.Frame_Nutzungsbedingungen.Close()
+        Forms.Frame_About.init(DbOf(s))
+        Forms.Frame_About.Show()
+        Forms.Frame_About.Button1.PerformClick()
+        Assert.Equal("Akzeptieren", Forms.Frame_Nutzungsbedingungen.Button1.Text)
+        Forms.Frame_Nutzungsbedingungen.Button1.PerformClick()
+        Application.DoEvents()
+        Assert.True(s.Controls.Contains(s.MenuStrip1))
+        Assert.True(ReadAgain().getAcceptTOU)
+        s.Close()
+    End Sub
+
     ''' <summary>Issue 18: a coming race whose day is above 12, imported in a series file.</summary>
     <Fact>
     Public Sub ComingRaceAfterThe12thIsListed()
