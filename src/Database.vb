@@ -123,7 +123,12 @@ Public Class Database
                 'RaceSeries-Objekt für diese Rennserie anlegen
                 ReDim Preserve allRaceSeries(nrOfRaceSeries)
                 'importieren
-                success = loadDataSet(location, arrPfad(1), nrOfRaceSeries)
+                Try
+                    success = loadDataSet(location, arrPfad(1), nrOfRaceSeries)
+                Catch ex As Exception
+                    reader.Close()
+                    Throw
+                End Try
 
                 'Skin einlesen
                 record = reader.ReadLine
@@ -243,8 +248,8 @@ Public Class Database
         Dim lines As String
         Dim serieName As String
         Dim success As Boolean = False
-        ' This reader only takes the name. loadDataSet opens the same file again with its own
-        ' reader, which read sharing allows.
+        ' This reader only takes the name and is closed once the name is checked, before
+        ' loadDataSet opens the same file again with its own reader.
         Dim reader As New StreamReader(location)
         Dim nameExists As Boolean
 
@@ -259,6 +264,7 @@ Public Class Database
                 reader.Close()
                 Return False
             End If
+            reader.Close()
             'Testen ob Serie bereits existiert
             For i = 0 To nrOfRaceSeries - 1
                 ' Names compare case-sensitively, so "F1" and "f1" count as different series.
@@ -396,7 +402,7 @@ Public Class Database
     ''' Replaces slot nr with a new RaceSerie named SeriesName before reading, so after a failed
     ''' load the slot holds whatever was read up to the error. Sections may come in any order and
     ''' unknown lines such as the #Name block are skipped. Each loader consumes its section through
-    ''' its closing "!" line. Reading stops only at "!Dataset", so the file must contain that line.
+    ''' its closing "!" line. Reading stops at "!Dataset"; a file that ends before it fails to load.
     ''' </summary>
     Private Function loadDataSet(ByVal location As String, ByVal SeriesName As String, ByVal nr As Integer) As Boolean
         Dim success As Boolean = True
@@ -414,6 +420,8 @@ Public Class Database
         Try
             FileContent = FileReader.ReadLine
             While (String.Compare(FileContent, "!Dataset") <> 0)
+                ' End of file without "!Dataset"
+                If FileContent Is Nothing Then Throw New EndOfStreamException()
 
                 If (String.Compare(FileContent, "#LastUpdate") = 0) Then
                     loadLastUpdate(FileReader, nr)
@@ -936,7 +944,7 @@ Public Class Database
             allRaceSeries(nrOfRaceSeries).setName(seriesname)
         End If
 
-        workingpath = workingpath & seriesname & "\"
+        workingpath = getTools.pfad & seriesname & "\"
 
         allRaceSeries(nrOfRaceSeries).setDefaultPoints()
 
@@ -1032,12 +1040,12 @@ Public Class Database
                     tempName = FileReader.ReadLine
                     fid = 0
                     'Wenn Fahrer gefunden wird dann Fahrerid speichern
-                    While ((String.Compare(tempName, allRaceSeries(nrOfRaceSeries).getDriver(fid).getName) <> 0) And (fid <= allRaceSeries(nrOfRaceSeries).getNrOfDrivers))
+                    While (fid < allRaceSeries(nrOfRaceSeries).getNrOfDrivers) AndAlso (String.Compare(tempName, allRaceSeries(nrOfRaceSeries).getDriver(fid).getName) <> 0)
                         fid += 1
                     End While
                     ' An unknown driver or team only shows a message; the id the search ended on
                     ' is stored anyway.
-                    If fid > allRaceSeries(nrOfRaceSeries).getNrOfDrivers Then
+                    If fid >= allRaceSeries(nrOfRaceSeries).getNrOfDrivers Then
                         MessageBox.Show("Den Fahrer " & tempName & " gibt es nicht!!")
                     End If
                     tempFahrerID = fid

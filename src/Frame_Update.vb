@@ -104,8 +104,8 @@ Public Class Frame_Update
     End Function
     Private Function isNewerVersion(ByVal onlineVersion As String) As Boolean
         Dim newer As Boolean = False
-        Dim offline As String() = database.getTools.version().Split(".")
-        Dim online As String() = onlineVersion.Split(".")
+        Dim offline As Double() = Array.ConvertAll(database.getTools.version().Split("."), Function(part) Val(part))
+        Dim online As Double() = Array.ConvertAll(onlineVersion.Split("."), Function(part) Val(part))
         ' Formate verschiedener offline Versionen und online dort angleichen.
         If offline.Length = 2 Then
             ReDim Preserve offline(2)
@@ -421,7 +421,7 @@ Public Class Frame_Update
     End Function
 
     Private Function hasListSeries(ByVal seriesName As String, ByVal seriesList() As UpdateInfo) As Integer
-        For j As Integer = 0 To seriesList.Length - 1
+        For j As Integer = 0 To nrOfUpdateFiles - 1
             If (seriesList(j).getName() = seriesName) Then
                 Return j
             End If
@@ -466,9 +466,9 @@ Public Class Frame_Update
                         If chk = True Then ' nur eine importierte Serie bekommt das Datum des Updates
                             Dim pos As Integer = database.getRaceSerieNrByName(orderedUpdateFiles(i).getName)
                             database.getRaceSerie(pos).setLastUpdated(orderedUpdateFiles(i).getDate)
+                        Else
+                            MsgBox("Fehler beim importieren der " & orderedUpdateFiles(i).getName)
                         End If
-                    Else
-                        MsgBox("Fehler beim importieren der " & orderedUpdateFiles(i).getName)
                     End If
                 Next
                 ' Alles hat geklappt

@@ -529,15 +529,15 @@ Public Class RaceSerie
     End Sub
 
     ''' <summary>
-    ''' Linear scan that stops on the last index. If no season has year y, a new Saison is returned
-    ''' that is not stored in the list.
+    ''' Linear scan that stops on the last index. If no season has year y, also with no season at
+    ''' all, a new Saison is returned that is not stored in the list.
     ''' </summary>
     Public Function getSaisonByYear(ByVal y As Integer) As Saison
         Dim id As Integer = 0
-        While y <> Me.season(id).getYear And id < Me.nrOfSeasons - 1
+        While id < Me.nrOfSeasons - 1 AndAlso y <> Me.season(id).getYear
             id = id + 1
         End While
-        If Me.season(id).getYear = y Then
+        If id < Me.nrOfSeasons AndAlso Me.season(id).getYear = y Then
             Return Me.season(id)
         End If
         Dim erg As New Saison

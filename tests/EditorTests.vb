@@ -23,6 +23,14 @@ Public Class EditorTests
 
         s.Close()
         s = AcceptedStart()
+        ' Issue 27: the file without its end marker is reported and not taken in.
+        Dim cut As String = Path.Combine(Path.GetTempPath(), "RacingDB-Export-ohne-Ende.xrdb")
+        File.WriteAllText(cut, File.ReadAllText(target).Replace("!Dataset", ""))
+        Using boxes As New MessageBoxes()
+            ChooseFile(cut, s.RennserieImportierenToolStripMenuItem1)
+            Assert.Equal({"Fehler beim Laden der Rennserie: Testserie"}, boxes.Texts)
+        End Using
+        Assert.Equal(0, s.TabControl1.TabPages.Count)
         Using boxes As New MessageBoxes()
             ChooseFile(target, s.RennserieImportierenToolStripMenuItem1)
             Assert.Equal({"Daten wurden erfolgreich importiert"}, boxes.Texts)

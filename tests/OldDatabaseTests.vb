@@ -39,5 +39,16 @@ Public Class OldDatabaseTests
         Assert.Equal({1, 0}, {race.getPole1, race.getFastest1})
         Assert.Equal({-1}, saison.getRace(1).getResult1)
         Assert.Equal({2008, 1, 1}, {serie.getChampion(0).getYear, serie.getChampion(0).getDriverID, serie.getChampion(0).getTeamID})
+
+        ' Issue 27: a second old series in the same session, one without a team season file.
+        Dim zweite As String = Path.Combine(DataDir, "Zweitserie")
+        CopyDir(TestData("Altserie"), zweite)
+        File.Delete(Path.Combine(zweite, "Teams", "Saison 2008.wf1"))
+        Using boxes As New MessageBoxes()
+            db.load_old_Database("Zweitserie")
+            Assert.Equal({"Das Team Toyota gibt es net!!"}, boxes.Texts)
+        End Using
+        Assert.Equal({"Altserie", "Zweitserie"}, {db.getRaceSerie(0).getName, db.getRaceSerie(1).getName})
+        Assert.Equal(3, db.getRaceSerie(1).getNrOfDrivers)
     End Sub
 End Class

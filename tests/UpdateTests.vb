@@ -66,7 +66,7 @@ Public Class UpdateTests
             f.CheckedListBox1.SetItemChecked(1, True)
             Using boxes As New MessageBoxes()
                 f.Button2.PerformClick()
-                Assert.Equal({"Fehler beim Laden der Rennserie: Nachwuchs Cup"}, boxes.Texts)
+                Assert.Equal({"Fehler beim Laden der Rennserie: Nachwuchs Cup", "Fehler beim importieren der Nachwuchs Cup"}, boxes.Texts)
             End Using
             Assert.True(f.Visible)
             Assert.Equal({"Testserie"}, s.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text))
