@@ -123,7 +123,10 @@ Public Class Frame_AllChampions
         ReDim driverFlag(nrOfLabels)
         ReDim driverLabel(nrOfLabels)
         ReDim teamLabel(nrOfLabels)
-        ' Clears the previous year's rows before this year's are added.
+        ' Clears and disposes the previous year's rows before this year's are added.
+        For Each c As Control In Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Panel1.Controls.Clear()
         '[RSN]
         '[Driver] [Team]

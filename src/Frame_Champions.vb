@@ -18,7 +18,11 @@ Public Class Frame_Champions
         Me.Opacity = database.getTools.getOpacity
         aktRennSerie = aktRS
     
-        ' Clearing first lets init run again without stacking duplicate tabs.
+        ' Clearing first lets init run again without stacking duplicate tabs; the old tabs are
+        ' disposed.
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
 
         Call loadFrame()

@@ -265,7 +265,8 @@ Public Class Frame_EditAllTracks
         Next
     End Function
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        changeRSN(ComboBox1.SelectedIndex, ListBox1.SelectedIndex)
+        ' The selected track belongs to the series left, so the new series' list starts unselected.
+        changeRSN(ComboBox1.SelectedIndex, -1)
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim ret As MsgBoxResult

@@ -56,7 +56,13 @@ Public Class Frame_EditKorrektPoints
 
     Private Sub clearPage()
         Me.TextBox1.Text = ""
+        For Each c As Control In Me.Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.Panel1.Controls.Clear()
+        For Each c As Control In Me.Panel2.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.Panel2.Controls.Clear()
     End Sub
 

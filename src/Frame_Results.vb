@@ -105,8 +105,15 @@ Public Class Frame_Results
         database = dataB
         Me.Opacity = database.getTools.getOpacity
         Me.BringToFront()
-        ' Removes the tabs of an earlier call so init can rebuild the form. The per-series arrays
-        ' keep their old values until loadFrame overwrites them.
+        ' Removes and disposes the tabs of an earlier call so init can rebuild the form. The
+        ' per-series arrays keep their old values until loadFrame overwrites them, except the
+        ' result lengths, which loadFrame sets back to 0. When the focus is on a tab page, Mono
+        ' moves it to the TabControl as the page goes, which then reads a tab from its empty list;
+        ' the TabControl takes the focus first.
+        If TabControl1.Contains(Me.ActiveControl) Then TabControl1.Select()
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
         aktRaceSerie = aktRS
         loadFrame()
@@ -118,9 +125,11 @@ Public Class Frame_Results
 
     Private Sub loadFrame()
 
-        ReDim Preserve f1_listenlaenge(database.getNrOfRaceSeries - 1)
-        ReDim Preserve f2_listenlaenge(database.getNrOfRaceSeries - 1)
-        ReDim Preserve f3_listenlaenge(database.getNrOfRaceSeries - 1)
+        ' The result lengths start at 0 again: biggest compares only the tabs built so far, so an old
+        ' length of a series that builds no race now would stay above the resized label arrays.
+        ReDim f1_listenlaenge(database.getNrOfRaceSeries - 1)
+        ReDim f2_listenlaenge(database.getNrOfRaceSeries - 1)
+        ReDim f3_listenlaenge(database.getNrOfRaceSeries - 1)
         ReDim Preserve s_listenlaenge(database.getNrOfRaceSeries - 1)
         ReDim Preserve aktSaison(database.getNrOfRaceSeries - 1)
         ReDim Preserve maxSaisons(database.getNrOfRaceSeries - 1)
@@ -170,8 +179,8 @@ Public Class Frame_Results
         ReDim Preserve streckenbild(database.getNrOfRaceSeries - 1)
         ReDim Preserve framebild(database.getNrOfRaceSeries - 1)
 
-        ' init may run again on the same form, so counting restarts here. The counter rises only
-        ' after a tab is complete, and every handler loops up to it.
+        ' init may run again on the same form, so counting restarts here, like the result lengths
+        ' above. The counter rises only after a tab is complete, and every handler loops up to it.
         nrOfTabpages = 0
 
         For rsn As Integer = 0 To database.getNrOfRaceSeries - 1
@@ -441,8 +450,11 @@ Public Class Frame_Results
     ''' </summary>
     Private Sub clearPage(ByVal rsn As Integer)
         TabResult1(rsn).Controls.Remove(pane_res1(rsn))
+        If pane_res1(rsn) IsNot Nothing Then pane_res1(rsn).Dispose()
         TabResult2(rsn).Controls.Remove(pane_res2(rsn))
+        If pane_res2(rsn) IsNot Nothing Then pane_res2(rsn).Dispose()
         TabResult3(rsn).Controls.Remove(pane_res3(rsn))
+        If pane_res3(rsn) IsNot Nothing Then pane_res3(rsn).Dispose()
         TabResults(rsn).Controls.Remove(TabResult1(rsn))
         TabResults(rsn).Controls.Remove(TabResult2(rsn))
         TabResults(rsn).Controls.Remove(TabResult3(rsn))
@@ -909,6 +921,9 @@ Public Class Frame_Results
     ''' </summary>
     Private Sub repaint_pfeil(ByVal rsn As Integer)
         Dim path As String
+        ' Each call reads the arrows from file again, so the pictures shown so far are released.
+        If button_prevR(rsn).Image IsNot Nothing Then button_prevR(rsn).Image.Dispose()
+        If button_nextR(rsn).Image IsNot Nothing Then button_nextR(rsn).Image.Dispose()
         If aktRace(rsn) = 0 Then
             path = database.getTools.pfad & "images\system\pflinks2.gif"
             button_prevR(rsn).Image = Image.FromFile(path)
@@ -950,6 +965,7 @@ Public Class Frame_Results
     ''' </summary>
     Private Sub clearRaceList(ByVal rsn As Integer)
         racelistBox(rsn).Controls.Remove(racelist(rsn))
+        racelist(rsn).Dispose()
         racelist(rsn) = New Panel
         racelist(rsn).SetBounds(5, 15, 245, 320)
         racelist(rsn).AutoScroll = True

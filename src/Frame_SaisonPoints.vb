@@ -40,8 +40,14 @@ Public Class Frame_SaisonPoints
         database = dataB
         Me.Opacity = database.getTools().getOpacity()
         Me.BringToFront()
-        ' Clears the tabs of an earlier init so that calling it again rebuilds the pages instead
-        ' of adding duplicates.
+        ' Clears and disposes the tabs of an earlier init so that calling it again rebuilds the
+        ' pages instead of adding duplicates. When the focus is on a tab page, Mono moves it to the
+        ' TabControl as the page goes, which then reads a tab from its empty list; the TabControl
+        ' takes the focus first.
+        If TabControl1.Contains(Me.ActiveControl) Then TabControl1.Select()
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
         aktRennSerie = aktRS                                 ' Tabpage, welche geöffnet wird
         loadFrame()
@@ -190,10 +196,12 @@ Public Class Frame_SaisonPoints
     End Sub
 
     Private Sub show_Saison(ByVal rsn As Integer, ByVal saison As Integer)
-        ' Drops the previous season's panel together with all its row labels before the new rows
-        ' are built.
+        ' Drops and disposes the previous season's panel together with all its row labels before
+        ' the new rows are built.
         group_fahrer(rsn).Controls.Remove(pane_fahrer(rsn))
+        If pane_fahrer(rsn) IsNot Nothing Then pane_fahrer(rsn).Dispose()
         group_team(rsn).Controls.Remove(pane_team(rsn))
+        If pane_team(rsn) IsNot Nothing Then pane_team(rsn).Dispose()
 
         pane_fahrer(rsn) = New Panel
         With pane_fahrer(rsn)

@@ -53,8 +53,14 @@ Public Class Frame_Saisonwertung
             Next
         End If
 
-        ' Clearing the panel drops the previous season's flags, names and position labels before
-        ' the new season is built.
+        ' Clearing the panel drops and disposes the previous season's flags, names, position labels
+        ' and flag tooltips before the new season is built.
+        For Each c As Control In Panel1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
+        For Each t As ToolTip In raceImageToolTip
+            If t IsNot Nothing Then t.Dispose()
+        Next
         Panel1.Controls.Clear()
 
 

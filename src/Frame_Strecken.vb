@@ -39,6 +39,13 @@ Public Class Frame_Strecken
     Public Sub init(ByVal datab As Database, ByVal tabNr As Integer)
         database = datab
         aktTab = tabNr
+        ' The tabs of an earlier call are disposed. When the focus is on a tab page, Mono moves it to
+        ' the TabControl as the page goes, which then reads a tab from its empty list; the
+        ' TabControl takes the focus first.
+        If TabControl1.Contains(Me.ActiveControl) Then TabControl1.Select()
+        For Each c As Control In TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         TabControl1.Controls.Clear()
         initTabPages()
         Me.BringToFront()
@@ -195,8 +202,11 @@ Public Class Frame_Strecken
                 ReDim Preserve land3(maxTabs, maxListLen)
             End If
             panel(rsn).AutoScroll = True
-            ' Clearing removes the previous season's rows from the panel before the new season is
-            ' built.
+            ' Clearing removes and disposes the previous season's rows from the panel before the new
+            ' season is built.
+            For Each c As Control In panel(rsn).Controls.Cast(Of Control)().ToList()
+                c.Dispose()
+            Next
             panel(rsn).Controls.Clear()
             topLabel(rsn).Text = "Rennkalender " & database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getYear()
             raceSeriesLabel(rsn).Text = database.getRaceSerie(rsn).getName()

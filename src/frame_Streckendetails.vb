@@ -107,6 +107,9 @@ Public Class Frame_Streckendetails
 
         Me.Text = db.getRaceSerie(rsn).getTrack(tid).getName() + " GP"
 
+        For Each c As Control In Me.TabControl1.Controls.Cast(Of Control)().ToList()
+            c.Dispose()
+        Next
         Me.TabControl1.Controls.Clear()
 
         Me.checkOtherRSN()

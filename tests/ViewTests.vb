@@ -46,6 +46,12 @@ Public Class ViewTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>A user's click on a button, which also gives it the focus; PerformClick leaves the focus.</summary>
+    Private Shared Sub ClickFocused(ByVal root As Control, ByVal caption As String)
+        Find(Of Button)(root, caption).Focus()
+        ClickButton(root, caption)
+    End Sub
+
     <Fact>
     Public Sub MainTabShowsSixButtonsAndComingRace()
         Dim s As Start = StartWithTestSeries()
@@ -72,11 +78,14 @@ Public Class ViewTests
         ClickButton(s.TabControl1, "Strecken")
         Dim f As Frame_Strecken = Forms.Frame_Strecken
         Assert.Equal({"06.03.2030", "Italien / Monza"}, RowOf(f, "06.03.2030"))
-        ClickButton(f, "<")
+        ClickFocused(f, "<")
         Assert.Contains("Rennkalender 2026", TextsOf(f))
         Assert.Equal({"Datum", "Strecke", "Pole (1. Rennen)", "Sieger (1. Rennen)", "Sieger (2. Rennen)"}, RowOf(f, "Datum"))
         Assert.Equal({"12.04.2026", "Belgien / Spa", "Luca Rossi", "Luca Rossi", "Jean Dupont"}, RowOf(f, "12.04.2026"))
         Assert.Equal({"10.05.2026", "Deutschland / Hockenheim", "Max Muster", "Luca Rossi", "Max Muster"}, RowOf(f, "10.05.2026"))
+        ' Issue 28: opened again while "<" has the focus, the window shows the newest season.
+        ClickButton(s.TabControl1, "Strecken")
+        Assert.Contains("Rennkalender 2030", TextsOf(f))
     End Sub
 
     <Fact>
@@ -84,13 +93,19 @@ Public Class ViewTests
         Dim s As Start = StartWithTestSeries()
         ClickButton(s.TabControl1, "Ergebnisse")
         Dim f As Frame_Results = Forms.Frame_Results
-        ClickButton(f, "<")
+        Dim list As Control = Find(Of GroupBox)(f, "Strecken").Controls(0)
+        ClickFocused(f, "<")
         Assert.Equal({"Pole", "Luca Rossi", "Schnellste Runde", "Jean Dupont", "1)", "Luca Rossi", "2)", "Max Muster", "3)", "Jean Dupont", "4)", "Tom Schmidt"},
                      TextsOf(Find(Of TabPage)(f, "1. Rennen")))
         Assert.Equal({"Pole", "Jean Dupont", "Schnellste Runde", "Tom Schmidt", "1)", "Jean Dupont", "2)", "Tom Schmidt", "3)", "Max Muster", "4)", "Luca Rossi"},
                      TextsOf(Find(Of TabPage)(f, "2. Rennen")))
+        Dim pane As Control = Find(Of TabPage)(f, "1. Rennen").Controls.OfType(Of Panel)().Single()
         ClickOn(Find(Of Label)(Find(Of GroupBox)(f, "Strecken"), "Deutschland / Hockenheim"))
         Assert.Contains("(2/2)", TextsOf(f))
+        ' Issue 28: the race list a season step replaces and the result panel a race change
+        ' replaces are disposed.
+        Assert.True(list.IsDisposed)
+        Assert.True(pane.IsDisposed)
         Assert.Equal({"1)", "Luca Rossi", "2)", "Jean Dupont", "3)", "Max Muster", "4)", "Tom Schmidt"},
                      TextsOf(Find(Of TabPage)(f, "1. Rennen")).Skip(4))
         ClickButton(f, "Saisonübersicht")
@@ -99,6 +114,33 @@ Public Class ViewTests
         Assert.Contains("Saisonübersicht 2026", TextsOf(sw))
         Assert.Equal({"Luca Rossi", "1/4", "1/2"}, RowOf(sw, "Luca Rossi"))
         Assert.Equal({"Max Muster", "2/3", "3/1"}, RowOf(sw, "Max Muster"))
+        ' Opened again while "<" has the focus.
+        ClickButton(s.TabControl1, "Ergebnisse")
+        Assert.Contains("2030", TextsOf(f))
+    End Sub
+
+    ''' <summary>
+    ''' Issue 28: Ergebnisse opened again while the window shows an older season of a second series
+    ''' whose newest season has no race yet.
+    ''' </summary>
+    <Fact>
+    Public Sub ResultsOpenedAgainAfterSteppingSecondSeries()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "RacingDB-Zweitserie.xrdb")
+        Dim text As String = IO.File.ReadAllText(TestData("Testserie.xrdb")).Replace("Testserie", "Zweitserie")
+        Dim race2030 As Integer = text.LastIndexOf("&Track")
+        IO.File.WriteAllText(file, text.Remove(race2030, text.LastIndexOf("/2030") - race2030))
+        Dim s As Start = StartWithTestSeries()
+        Using boxes As New MessageBoxes()
+            ChooseFile(file, s.RennserieImportierenToolStripMenuItem1)
+        End Using
+        ClickButton(s.TabControl1, "Ergebnisse")
+        Dim f As Frame_Results = Forms.Frame_Results
+        f.TabControl1.SelectedIndex = 1
+        ClickButton(f.TabControl1.TabPages(1), "<")
+        Assert.Contains("2026", TextsOf(f.TabControl1.TabPages(1)))
+        ClickButton(s.TabControl1, "Ergebnisse")
+        ClickOn(f.TabControl1.TabPages(0).Controls.OfType(Of Label)().Single(Function(l) l.Text = "Italien / Monza"))
+        Assert.Equal("Monza GP", Forms.Frame_Streckendetails.Text)
     End Sub
 
     <Fact>
@@ -107,14 +149,20 @@ Public Class ViewTests
         ClickButton(s.TabControl1, "Saisonwertung")
         Dim f As Frame_SaisonPoints = Forms.Frame_SaisonPoints
         ClickButton(f, "<")
-        ClickButton(f, "<")
+        Dim shown As Control() = {Find(Of GroupBox)(f, "Fahrerwertung:").Controls(0), Find(Of GroupBox)(f, "Teamwertung:").Controls(0)}
+        ClickFocused(f, "<")
         Assert.Contains("2025", TextsOf(f))
+        ' Issue 28: the panels a season step replaces are disposed.
+        Assert.All(shown, Sub(c) Assert.True(c.IsDisposed))
         Dim drivers As GroupBox = Find(Of GroupBox)(f, "Fahrerwertung:")
         Assert.Equal({"1)", "Max Muster", "Rot Racing", "22"}, RowOf(drivers, "Max Muster"))
         Assert.Equal({"2)", "Luca Rossi", "Blau Motorsport", "18"}, RowOf(drivers, "Luca Rossi"))
         Dim teams As GroupBox = Find(Of GroupBox)(f, "Teamwertung:")
         Assert.Equal({"1)", "Rot Racing", "33"}, RowOf(teams, "Rot Racing"))
         Assert.Equal({"2)", "Blau Motorsport", "29"}, RowOf(teams, "Blau Motorsport"))
+        ' Opened again while "<" has the focus.
+        ClickButton(s.TabControl1, "Saisonwertung")
+        Assert.Contains("2030", TextsOf(f))
     End Sub
 
     <Fact>
