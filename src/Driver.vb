@@ -40,9 +40,7 @@ Public Class Driver
     End Sub
 
     Public Function getName() As String
-        Dim temp As String
-        temp = vorname + " " + nachname
-        Return temp
+        Return vorname + " " + nachname
     End Function
 
     Public Function getID() As Integer
