@@ -297,8 +297,8 @@ Public Class Database
                                 addRaceSerieFolders(i)
                                 success = False
                             Else
-                                Dim umbenannt As String = tools.pfad & "\" & serieName & "\databkup.xrdb"
-                                If (loadDataSet(umbenannt, serieName, i) = True) Then
+                                Dim backupFile As String = tools.pfad & "\" & serieName & "\databkup.xrdb"
+                                If (loadDataSet(backupFile, serieName, i) = True) Then
                                     addRaceSerieFolders(i)
                                     success = False
                                 End If
