@@ -479,7 +479,7 @@ Public Class Database
         Dim splitter() As String = New String(1) {}
         Dim sid, tid, trackid, fastest, pole As Integer
         Dim points As Double
-        Dim w2, f2, w3, f3 As Integer
+        Dim pole2, fastest2, pole3, fastest3 As Integer
         record = FileReader.ReadLine()
         While (String.Compare(record, "!Saisons") <> 0)
             Year = Integer.Parse(record)
@@ -579,11 +579,11 @@ Public Class Database
 
                 If allRaceSeries(nr).getSaisonByYear(Year).getRacesPerWeekend > 1 Then
                     splitter = Split(record, "=")
-                    w2 = Integer.Parse(splitter(1))
+                    pole2 = Integer.Parse(splitter(1))
 
                     record = FileReader.ReadLine
                     splitter = Split(record, "=")
-                    f2 = Integer.Parse(splitter(1))
+                    fastest2 = Integer.Parse(splitter(1))
 
                     record = FileReader.ReadLine
                     record = FileReader.ReadLine
@@ -595,17 +595,17 @@ Public Class Database
                         i = i + 1
                         record = FileReader.ReadLine
                     End While
-                    allRaceSeries(nr).getSaisonByYear(Year).addRaceResult2(rennnr, Result2, w2, f2)
+                    allRaceSeries(nr).getSaisonByYear(Year).addRaceResult2(rennnr, Result2, pole2, fastest2)
                     record = FileReader.ReadLine
                 End If
 
                 If allRaceSeries(nr).getSaisonByYear(Year).getRacesPerWeekend > 2 Then
                     splitter = Split(record, "=")
-                    w3 = Integer.Parse(splitter(1))
+                    pole3 = Integer.Parse(splitter(1))
 
                     record = FileReader.ReadLine
                     splitter = Split(record, "=")
-                    f3 = Integer.Parse(splitter(1))
+                    fastest3 = Integer.Parse(splitter(1))
 
                     record = FileReader.ReadLine
                     record = FileReader.ReadLine
@@ -617,7 +617,7 @@ Public Class Database
                         i = i + 1
                         record = FileReader.ReadLine
                     End While
-                    allRaceSeries(nr).getSaisonByYear(Year).addRaceResult3(rennnr, Result3, w3, f3)
+                    allRaceSeries(nr).getSaisonByYear(Year).addRaceResult3(rennnr, Result3, pole3, fastest3)
                     record = FileReader.ReadLine
                 End If
 
