@@ -761,10 +761,10 @@ Public Class Database
     Public Sub sortNations()
         Dim i As Integer
         Dim tmp As String
-        Dim n As Boolean = False
+        Dim sorted As Boolean = False
 
-        While (n = False)
-            n = True
+        While (sorted = False)
+            sorted = True
             For i = 0 To nrOfNations - 2
                 If (String.Compare(Nations(i), _
                         Nations(i + 1)) > 0) Then
@@ -772,7 +772,7 @@ Public Class Database
                     tmp = Nations(i)
                     Nations(i) = Nations(i + 1)
                     Nations(i + 1) = tmp
-                    n = False
+                    sorted = False
                 End If
             Next
         End While
