@@ -1273,19 +1273,19 @@ Public Class Database
     End Sub
 
     ''' <summary>
-    ''' folder is the full path of the file to write, not a directory; an existing file there is
+    ''' location is the full path of the file to write, not a directory; an existing file there is
     ''' overwritten.
     ''' </summary>
-    Public Sub exportSerie(ByVal nr As Integer, ByVal folder As String)
-        flushSerie(nr, folder)
+    Public Sub exportSerie(ByVal nr As Integer, ByVal location As String)
+        flushSerie(nr, location)
     End Sub
 
     ''' <summary>
     ''' Writes the layout loadDataSet and loadDataSaison read back; the line order of every block
     ''' must stay in step with them.
     ''' </summary>
-    Private Sub flushSerie(ByVal nr As Integer, ByVal folder As String)
-        Dim FileWriter As New StreamWriter(folder)
+    Private Sub flushSerie(ByVal nr As Integer, ByVal location As String)
+        Dim FileWriter As New StreamWriter(location)
         ' The #Name block is read only by importSerie; loadDataSet skips it.
         FileWriter.WriteLine("#Name")
         FileWriter.WriteLine(allRaceSeries(nr).getName)
