@@ -404,10 +404,10 @@ Public Class RaceSerie
     ''' that season's getActiveDrivers is taken as champion, so that list must hold the leader at
     ''' index 0.
     ''' </summary>
-    Public Sub loadChampion(ByVal year As Integer)
+    Public Sub loadChampion(ByVal nr As Integer)
         Dim found As Boolean = False
         For i = 0 To Me.nrOfChampions - 1
-            If Me.allChampions(i).getYear = Me.season(year).getYear Then
+            If Me.allChampions(i).getYear = Me.season(nr).getYear Then
                 found = True
 
                 ' The old champion loses a title before the new one gains it. If the same driver
@@ -415,17 +415,17 @@ Public Class RaceSerie
                 Dim d2 As Integer = Me.allChampions(i).getDriverID
                 Me.getDriver(d2).removeChampionTitel()
 
-                Dim d1 As Integer = Me.season(year).getActiveDrivers(0).getDriverID
+                Dim d1 As Integer = Me.season(nr).getActiveDrivers(0).getDriverID
                 Me.getDriver(d1).addChampionTitel()
 
-                Me.allChampions(i).setChamp(Me.season(year).getYear, d1, Me.season(year).getActiveDrivers(0).getTeamID)
+                Me.allChampions(i).setChamp(Me.season(nr).getYear, d1, Me.season(nr).getActiveDrivers(0).getTeamID)
             End If
         Next
 
         ' With no champion stored for that year yet, addChampion creates the entry and adds the
         ' title itself.
         If found = False Then
-            Me.addChampion(Me.season(year).getYear, Me.getSaison(year).getActiveDrivers(0).getDriverID, Me.getSaison(year).getActiveDrivers(0).getTeamID)
+            Me.addChampion(Me.season(nr).getYear, Me.getSaison(nr).getActiveDrivers(0).getDriverID, Me.getSaison(nr).getActiveDrivers(0).getTeamID)
         End If
     End Sub
 
