@@ -136,64 +136,64 @@ Public Class Start
 
             bgimages(i) = New PictureBox
             With bgimages(i)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\titel.jpg"
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\titel.jpg"
                 ' The image is decoded from a MemoryStream so the file stream can be closed right
                 ' away and the skin file is not held open. GDI+ needs an Image's stream to stay
                 ' alive as long as the Image, so the MemoryStream is not disposed here.
-                If System.IO.File.Exists(blbImagePath) Then
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream(imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Dispose()
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Dispose()
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     ' defaultBG.jpg is opened without an existence check. It must be present
                     ' whenever a skin has no titel.jpg, or FileMode.Open throws.
-                    blbImagePath = db.getTools.pfad + "images\system\defaultBG.jpg"
+                    imagePath = db.getTools.pfad + "images\system\defaultBG.jpg"
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream(blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream(imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the PictureBox control. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 End If
 
                 .SetBounds(0, 0, TabControl1.Width, TabControl1.Height)
@@ -227,33 +227,33 @@ Public Class Start
                 ' the second is Y. Width and height are fixed at 120 x 30 whatever the size of the
                 ' skin image.
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Strecken.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Strecken.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     ' Without a skin image the button falls back to a text caption. The other five
                     ' buttons follow the same rule.
@@ -268,33 +268,33 @@ Public Class Start
             raceResultButton(i) = New Button
             With raceResultButton(i)
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Ergebnisse.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Ergebnisse.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     .Text = "Ergebnisse"
                 End If
@@ -306,33 +306,33 @@ Public Class Start
             saisonwertungButton(i) = New Button
             With saisonwertungButton(i)
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Saisonwertung.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Saisonwertung.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     .Text = "Saisonwertung"
                 End If
@@ -344,33 +344,33 @@ Public Class Start
             fahrerButton(i) = New Button
             With fahrerButton(i)
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Fahrer.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Fahrer.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     .Text = "Alle Fahrer"
                 End If
@@ -381,33 +381,33 @@ Public Class Start
             teamsButton(i) = New Button
             With teamsButton(i)
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Teams.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Teams.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     .Text = "Alle Teams"
                 End If
@@ -419,33 +419,33 @@ Public Class Start
             champsButton(i) = New Button
             With champsButton(i)
                 .SetBounds(Integer.Parse(fileReader.ReadLine), Integer.Parse(fileReader.ReadLine), 120, 30)
-                Dim blbImagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Champions.jpg"
-                If System.IO.File.Exists(blbImagePath) Then
+                Dim imagePath As String = db.getTools.pfad + "images\skins\" + db.getRaceSerie(i).getSkin + "\Champions.jpg"
+                If System.IO.File.Exists(imagePath) Then
                     ' Attach a file stream to a file. 
-                    Dim fsHinweisImage As New System.IO.FileStream _
-                        (blbImagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    Dim fsImage As New System.IO.FileStream _
+                        (imagePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                     ' Attach a reader to the file stream. 
-                    Dim rdrHinweisImage As New System.IO.BinaryReader(fsHinweisImage)
+                    Dim rdrImage As New System.IO.BinaryReader(fsImage)
 
                     ' Get the file length in bytes. 
-                    Dim bytHinweisImageLength As Long = fsHinweisImage.Length
+                    Dim bytImageLength As Long = fsImage.Length
 
                     ' Allocate memory for a byte array and read the image 
                     ' into it. 
-                    Dim bytHinweisImage(bytHinweisImageLength) As Byte
-                    rdrHinweisImage.Read(bytHinweisImage, 0, bytHinweisImageLength)
-                    fsHinweisImage.Close()
-                    rdrHinweisImage.Close()
+                    Dim bytImage(bytImageLength) As Byte
+                    rdrImage.Read(bytImage, 0, bytImageLength)
+                    fsImage.Close()
+                    rdrImage.Close()
 
                     ' Attach the byte array into a memory stream. 
-                    Dim memHinweisImage As New System.IO.MemoryStream
-                    memHinweisImage.Write(bytHinweisImage, 0, bytHinweisImage.Length)
-                    memHinweisImage.Position = 0
+                    Dim memImage As New System.IO.MemoryStream
+                    memImage.Write(bytImage, 0, bytImage.Length)
+                    memImage.Position = 0
 
                     ' Attach the memory stream containing the image 
                     ' to the button. 
-                    .Image = New Bitmap(Image.FromStream(memHinweisImage))
+                    .Image = New Bitmap(Image.FromStream(memImage))
                 Else
                     .Text = "Alle Meister"
                 End If
@@ -797,14 +797,14 @@ Public Class Start
                     .SetBounds(3, 43 * i + 15, 20, 13)
                     ' The flag file is named after the country string, with default.jpg as the
                     ' fallback. If that file is missing too, the flag stays blank.
-                    Dim blbImagePath As String = db.getTools.pfad + "images\" + allCalendarEntrys(i).country + ".jpg"
-                    If System.IO.File.Exists(blbImagePath) Then
-                        .ImageLocation = blbImagePath
+                    Dim imagePath As String = db.getTools.pfad + "images\" + allCalendarEntrys(i).country + ".jpg"
+                    If System.IO.File.Exists(imagePath) Then
+                        .ImageLocation = imagePath
                         .Load()
                     Else
-                        blbImagePath = db.getTools.pfad + "images\default.jpg"
-                        If System.IO.File.Exists(blbImagePath) Then
-                            .ImageLocation = blbImagePath
+                        imagePath = db.getTools.pfad + "images\default.jpg"
+                        If System.IO.File.Exists(imagePath) Then
+                            .ImageLocation = imagePath
                             .Load()
                         End If
                     End If
