@@ -817,8 +817,7 @@ Public Class Start
                     Dim country As String = allCalendarEntrys(i).country
                     Dim streckenname As String = db.getRaceSerie(allCalendarEntrys(i).raceSerie).getTrack(allCalendarEntrys(i).raceID).getName
 
-                    Dim streckenDetails As String = streckenname & " (" & country & ")"
-                    .Text = streckenDetails
+                    .Text = streckenname & " (" & country & ")"
                     .ForeColor = System.Drawing.Color.Green
                     ' Only the track label is clickable. label_Click finds the entry through the
                     ' racePlace array.
