@@ -98,15 +98,15 @@ Partial Public Class Frame_EditSkins
 
     Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
         If TextBox13.Text <> "" Then
-            Dim gutesMaedel As Boolean = True
+            Dim nameFrei As Boolean = True
             For i = 0 To allSkins.Length - 1
                 ' Both sides are trimmed before they are compared, and the case is ignored, as
                 ' the folder names are.
                 If String.Compare(allSkins(i).Trim, TextBox13.Text.Trim, True) = 0 Then
-                    gutesMaedel = False
+                    nameFrei = False
                 End If
             Next
-            If gutesMaedel Then
+            If nameFrei Then
 
                 ' The old length is the index of the new slot. For example, with 3 skins newp is
                 ' 3, and ReDim Preserve allSkins(3) gives a length of 4.
