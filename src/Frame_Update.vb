@@ -164,26 +164,26 @@ Public Class Frame_Update
             line = parser.ReadLine()
             While line.CompareTo("!Series") <> 0
                 ReDim Preserve seriesList(nrOfUpdateFiles)
-                Dim faktory As New UpdateInfo
+                Dim seriesInfo As New UpdateInfo
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("name") = 0 Then
-                    faktory.setName(nextEntry(1))
+                    seriesInfo.setName(nextEntry(1))
                 End If
                 line = parser.ReadLine()
 
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("date") = 0 Then
-                    faktory.setDate(nextEntry(1))
+                    seriesInfo.setDate(nextEntry(1))
                 End If
                 line = parser.ReadLine()
 
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("file") = 0 Then
-                    faktory.setFile(nextEntry(1))
+                    seriesInfo.setFile(nextEntry(1))
                 End If
                 line = parser.ReadLine()
                 ' Item hinzufügen
-                seriesList(nrOfUpdateFiles) = faktory
+                seriesList(nrOfUpdateFiles) = seriesInfo
                 nrOfUpdateFiles = nrOfUpdateFiles + 1
                 ' Naechste Zeile nicht lesen, denn Schleifendurchlauf beginnt mit !Series
             End While
@@ -265,26 +265,26 @@ Public Class Frame_Update
             line = parser.ReadLine()
             While line.CompareTo("!Series_Version_1.5") <> 0
                 ReDim Preserve seriesList(nrOfUpdateFiles)
-                Dim faktory As New UpdateInfo
+                Dim seriesInfo As New UpdateInfo
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("name") = 0 Then
-                    faktory.setName(nextEntry(1))
+                    seriesInfo.setName(nextEntry(1))
                 End If
                 line = parser.ReadLine()
 
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("date") = 0 Then
-                    faktory.setDate(nextEntry(1))
+                    seriesInfo.setDate(nextEntry(1))
                 End If
                 line = parser.ReadLine()
 
                 nextEntry = line.Split("=")
                 If nextEntry(0).CompareTo("file") = 0 Then
-                    faktory.setFile(nextEntry(1))
+                    seriesInfo.setFile(nextEntry(1))
                 End If
                 line = parser.ReadLine()
                 ' Item hinzufügen
-                seriesList(nrOfUpdateFiles) = faktory
+                seriesList(nrOfUpdateFiles) = seriesInfo
                 nrOfUpdateFiles = nrOfUpdateFiles + 1
                 ' Naechste Zeile nicht lesen, denn Schleifendurchlauf beginnt mit !Series
             End While
