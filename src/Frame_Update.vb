@@ -458,10 +458,10 @@ Public Class Frame_Update
             Next
             If allFilesDownloaded Then
                 Dim chk As Boolean = True
-                Dim fails As String = ""
+                Dim updatedNames As String = ""
                 For Each i As Object In CheckedListBox1.CheckedIndices
                     If chk = True Then ' Updates importieren , falls bisher noch nichts schief ging
-                        fails = fails + vbNewLine + orderedUpdateFiles(i).getName
+                        updatedNames = updatedNames + vbNewLine + orderedUpdateFiles(i).getName
                         chk = database.importSerie(database.getTools.getUpdatePfad() & orderedUpdateFiles(i).getFileName & ".xrdb", False)
                         If chk = True Then ' nur eine importierte Serie bekommt das Datum des Updates
                             Dim pos As Integer = database.getRaceSerieNrByName(orderedUpdateFiles(i).getName)
@@ -483,7 +483,7 @@ Public Class Frame_Update
                     Next
                     database.flush()
                     Call Me.super.initStartframe()
-                    Dim outstr As String = "Folgende Rennserien wurden erfolgreich aktualisiert: " + fails
+                    Dim outstr As String = "Folgende Rennserien wurden erfolgreich aktualisiert: " + updatedNames
                     If newFlaggenStr <> "" Then
                         outstr = outstr + vbNewLine + vbNewLine + "Neue Länderflaggen:" + newFlaggenStr
                     End If
