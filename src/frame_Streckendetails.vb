@@ -371,7 +371,7 @@ Public Class Frame_Streckendetails
     ''' appearance in any of them, so an entry can have zero in the other two counters. The lists
     ''' skip those entries through their "&gt; 0" checks.
     ''' </summary>
-    Private Sub addmostPole(ByVal did As Object)
+    Private Sub addmostPole(ByVal did As Integer)
         Dim i As Integer
         Dim j As Integer
 
@@ -391,14 +391,14 @@ Public Class Frame_Streckendetails
                 ReDim Preserve Me.mostEntry(Me.mostEntrySize)
                 j = Me.mostEntrySize
                 Me.mostEntry(j) = New trackDriverEntry
-                Me.mostEntry(j).driverID = CInt(did)
+                Me.mostEntry(j).driverID = did
                 Me.mostEntrySize += 1
             End If
             Me.mostEntry(j).pole += 1
         End If
     End Sub
 
-    Private Sub addmostWin(ByVal did As Object)
+    Private Sub addmostWin(ByVal did As Integer)
         Dim i As Integer
         Dim j As Integer
 
@@ -416,14 +416,14 @@ Public Class Frame_Streckendetails
                 ReDim Preserve Me.mostEntry(Me.mostEntrySize)
                 j = Me.mostEntrySize
                 Me.mostEntry(j) = New trackDriverEntry
-                Me.mostEntry(j).driverID = CInt(did)
+                Me.mostEntry(j).driverID = did
                 Me.mostEntrySize += 1
             End If
             Me.mostEntry(j).won += 1
         End If
     End Sub
 
-    Private Sub addmostFR(ByVal did As Object)
+    Private Sub addmostFR(ByVal did As Integer)
         Dim i As Integer
         Dim j As Integer
 
@@ -441,7 +441,7 @@ Public Class Frame_Streckendetails
                 ReDim Preserve Me.mostEntry(Me.mostEntrySize)
                 j = Me.mostEntrySize
                 Me.mostEntry(j) = New trackDriverEntry
-                Me.mostEntry(j).driverID = CInt(did)
+                Me.mostEntry(j).driverID = did
                 Me.mostEntrySize += 1
             End If
             Me.mostEntry(j).fr += 1
