@@ -471,11 +471,10 @@ Public Class Frame_Streckendetails
         ' tab.
         calculate_Display(tabNr)
 
-        Dim m As String = CType(Me.tabHasRaceID(tabNr), String)
         ' pfad is joined without a separator, so it has to end in a backslash. For track id 7 the
         ' picture is read from pfad + series name + "\images\strecken\7.jpg". If neither that file
         ' nor the default exists, the picture box stays empty.
-        trackPath = db.getTools.pfad + db.getRaceSerie(rsn).getName() + "\images\strecken\" + m + ".jpg"
+        trackPath = db.getTools.pfad + db.getRaceSerie(rsn).getName() + "\images\strecken\" + CStr(Me.tabHasRaceID(tabNr)) + ".jpg"
 
         If System.IO.File.Exists(trackPath) Then
             Me.trackImage(tabNr).ImageLocation = trackPath
