@@ -707,54 +707,54 @@ Public Class Frame_Streckendetails
     End Sub
 
     Private Sub sortEntryByWinners()
-        Dim flag1 As Boolean = False
+        Dim sorted As Boolean = False
         Dim i As Integer
         Dim trd As trackDriverEntry
 
-        While Not flag1
-            flag1 = True
+        While Not sorted
+            sorted = True
             For i = 0 To Me.mostEntrySize - 2
                 If Me.mostEntry(i).won < Me.mostEntry(i + 1).won Then
                     trd = Me.mostEntry(i)
                     Me.mostEntry(i) = Me.mostEntry(i + 1)
                     Me.mostEntry(i + 1) = trd
-                    flag1 = False
+                    sorted = False
                 End If
             Next i
         End While
     End Sub
 
     Private Sub sortEntryByPoles()
-        Dim flag1 As Boolean = False
+        Dim sorted As Boolean = False
         Dim i As Integer
         Dim trd As trackDriverEntry
 
-        While Not flag1
-            flag1 = True
+        While Not sorted
+            sorted = True
             For i = 0 To Me.mostEntrySize - 2
                 If Me.mostEntry(i).pole < Me.mostEntry(i + 1).pole Then
                     trd = Me.mostEntry(i)
                     Me.mostEntry(i) = Me.mostEntry(i + 1)
                     Me.mostEntry(i + 1) = trd
-                    flag1 = False
+                    sorted = False
                 End If
             Next i
         End While
     End Sub
 
     Private Sub sortEntryByFR()
-        Dim flag1 As Boolean = False
+        Dim sorted As Boolean = False
         Dim i As Integer
         Dim trd As trackDriverEntry
 
-        While Not flag1
-            flag1 = True
+        While Not sorted
+            sorted = True
             For i = 0 To Me.mostEntrySize - 2
                 If Me.mostEntry(i).fr < Me.mostEntry(i + 1).fr Then
                     trd = Me.mostEntry(i)
                     Me.mostEntry(i) = Me.mostEntry(i + 1)
                     Me.mostEntry(i + 1) = trd
-                    flag1 = False
+                    sorted = False
                 End If
             Next i
         End While
@@ -766,13 +766,13 @@ Public Class Frame_Streckendetails
     ''' 2003, 2001. Equal years keep their race order.
     ''' </summary>
     Private Sub sortAllWinners()
-        Dim flag1 As Boolean = False
+        Dim sorted As Boolean = False
         Dim i As Integer
         Dim tmp As Integer
         Dim t2 As Integer
 
-        While Not flag1
-            flag1 = True
+        While Not sorted
+            sorted = True
             ' The loop uses winningYear.Length, not nrOfWinners. The two agree once there is at
             ' least one winner. With no winners the single starting slot leaves nothing to
             ' compare.
@@ -786,7 +786,7 @@ Public Class Frame_Streckendetails
                     Me.allWinner(i) = Me.allWinner(i + 1)
                     Me.allWinner(i + 1) = t2
 
-                    flag1 = False
+                    sorted = False
                 End If
             Next i
         End While
