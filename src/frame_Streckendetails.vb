@@ -455,16 +455,16 @@ Public Class Frame_Streckendetails
     Private Sub loadTrack(ByVal tabNr As Integer, ByVal rsn As Integer)
         Dim trackPath As String
         Dim i As Integer
-        Dim d As String
+        Dim nation As String
         Dim pt As String
         Dim j As Integer
-        Dim d2 As String
+        Dim nation2 As String
         Dim pt2 As String
         Dim k As Integer
-        Dim d3 As String
+        Dim nation3 As String
         Dim pt3 As String
         Dim l As Integer
-        Dim d4 As String
+        Dim nation4 As String
         Dim pt4 As String
 
         ' This fills the shared winner and entry fields read below, so it must run first for this
@@ -510,10 +510,10 @@ Public Class Frame_Streckendetails
                 With Me.winnerFlag(tabNr, i)
                     .SizeMode = PictureBoxSizeMode.StretchImage
                     .SetBounds(40, (20 * i), 20, 13)
-                    d = db.getRaceSerie(rsn).getDriver(Me.allWinner(i)).getNation
+                    nation = db.getRaceSerie(rsn).getDriver(Me.allWinner(i)).getNation
                     ' Flag files are named after the driver's nation string. If that file is
                     ' missing, default.jpg is used, and with neither file the flag stays blank.
-                    pt = db.getTools.pfad + "images\" + d + ".jpg"
+                    pt = db.getTools.pfad + "images\" + nation + ".jpg"
                     If System.IO.File.Exists(pt) Then
                         .ImageLocation = pt
                         .Load()
@@ -561,8 +561,8 @@ Public Class Frame_Streckendetails
                     With Me.mostWinFlag(tabNr, j)
                         .SizeMode = PictureBoxSizeMode.StretchImage
                         .SetBounds(30, (20 * j) + 20, 20, 13)
-                        d2 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(j).driverID).getNation
-                        pt2 = db.getTools.pfad + "images\" + d2 + ".jpg"
+                        nation2 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(j).driverID).getNation
+                        pt2 = db.getTools.pfad + "images\" + nation2 + ".jpg"
                         If System.IO.File.Exists(pt2) Then
                             .ImageLocation = pt2
                             .Load()
@@ -617,8 +617,8 @@ Public Class Frame_Streckendetails
                     With Me.mostPolesFlag(tabNr, k)
                         .SizeMode = PictureBoxSizeMode.StretchImage
                         .SetBounds(30, (20 * k) + 20, 20, 13)
-                        d3 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(k).driverID).getNation
-                        pt3 = db.getTools.pfad + "images\" + d3 + ".jpg"
+                        nation3 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(k).driverID).getNation
+                        pt3 = db.getTools.pfad + "images\" + nation3 + ".jpg"
                         If System.IO.File.Exists(pt3) Then
                             .ImageLocation = pt3
                             .Load()
@@ -670,8 +670,8 @@ Public Class Frame_Streckendetails
                     With Me.mostFRFlag(tabNr, l)
                         .SizeMode = PictureBoxSizeMode.StretchImage
                         .SetBounds(30, (20 * l) + 20, 20, 13)
-                        d4 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(l).driverID).getNation
-                        pt4 = db.getTools.pfad + "images\" + d4 + ".jpg"
+                        nation4 = db.getRaceSerie(rsn).getDriver(Me.mostEntry(l).driverID).getNation
+                        pt4 = db.getTools.pfad + "images\" + nation4 + ".jpg"
                         If System.IO.File.Exists(pt4) Then
                             .ImageLocation = pt4
                             .Load()
