@@ -114,8 +114,7 @@ Public Class Frame_Saisonwertung
         Dim j As Integer
         Dim nr As Integer
         Dim path As String
-        Dim y As Integer
-        Dim x As Integer
+        Dim driverID As Integer
         Dim nation As String
         Dim country As String
         Dim pathtmp As String
@@ -158,8 +157,8 @@ Public Class Frame_Saisonwertung
             driverName(i) = New Label
             With driverName(i)
                 .SetBounds(35, 20 * i + 25, 130, 20)
-                x = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
-                .Text = database.getRaceSerie(rsn).getDriver(x).getName()
+                driverID = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
+                .Text = database.getRaceSerie(rsn).getDriver(driverID).getName()
                 .ForeColor = Color.Blue
                 AddHandler .Click, AddressOf driverClick
             End With
@@ -176,18 +175,18 @@ Public Class Frame_Saisonwertung
                         ' The column x is 177 + j * plusbreite. For example, race 3 at 45 gives
                         ' 312.
                         .SetBounds(177 + (j * plusbreite), (20 * i) + 25, 20, 20)
-                        y = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
-                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(y, 1)
+                        driverID = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
+                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(driverID, 1)
                     End If
                     If database.getRaceSerie(rsn).getSaison(aktSaison).getRacesPerWeekend() = 2 Then
                         .SetBounds(177 + (j * plusbreite), (20 * i) + 25, 40, 20)
-                        y = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
-                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(y, 2)
+                        driverID = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
+                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(driverID, 2)
                     End If
                     If database.getRaceSerie(rsn).getSaison(aktSaison).getRacesPerWeekend() = 3 Then
                         .SetBounds(177 + (j * plusbreite), (20 * i) + 25, 40, 20)
-                        y = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
-                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(y, 3)
+                        driverID = database.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(i).getDriverID()
+                        .Text = database.getRaceSerie(rsn).getSaison(aktSaison).getRace(j).getPositionOf(driverID, 3)
                     End If
 
                     .TextAlign = ContentAlignment.TopLeft
