@@ -176,7 +176,7 @@ Public Class Frame_Strecken
 
     Private Sub loadSaison(ByVal rsn As Integer)
         Dim i As Integer
-        Dim temp As Integer
+        Dim row As Integer
         Dim j As Integer
         Dim land1_code As String
         Dim land2_code As String
@@ -276,15 +276,15 @@ Public Class Frame_Strecken
             For i = 0 To database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getNrOfRaces - 1
                 ' Row 0 is the header, so race i goes into row i + 1 at y = 20 * row. For example,
                 ' race index 2 is row 3 at y = 60.
-                temp = i + 1
-                datumLabel(rsn, temp) = New Label
-                With datumLabel(rsn, temp)
+                row = i + 1
+                datumLabel(rsn, row) = New Label
+                With datumLabel(rsn, row)
                     .Text = database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getRace(i).getDate
-                    .SetBounds(5, 20 * temp, 70, 20)
+                    .SetBounds(5, 20 * row, 70, 20)
                 End With
-                panel(rsn).Controls.Add(datumLabel(rsn, temp))
-                streckeLabel(rsn, temp) = New Label
-                With streckeLabel(rsn, temp)
+                panel(rsn).Controls.Add(datumLabel(rsn, row))
+                streckeLabel(rsn, row) = New Label
+                With streckeLabel(rsn, row)
                     ' The race ID is used directly as the index into the series' track list.
                     ' labelClick passes the same ID to the track details.
                     j = database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getRace(i).getID
@@ -293,10 +293,10 @@ Public Class Frame_Strecken
                     land1_code = database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getRace(i).getCountry
                     .Text = land1_code & " / " & database.getRaceSerie(rsn).getTrack(j).getName
                     .ForeColor = Drawing.Color.Green
-                    .SetBounds(76, 20 * temp, 160, 20)
+                    .SetBounds(76, 20 * row, 160, 20)
                     AddHandler .Click, AddressOf labelClick
                 End With
-                panel(rsn).Controls.Add(streckeLabel(rsn, temp))
+                panel(rsn).Controls.Add(streckeLabel(rsn, row))
                 ' These hold the drivers for columns 1, 2 and 3 whatever the column means. -1
                 ' means no driver, so that cell and its flag are left out. With an unlisted
                 ' races-per-weekend value all three stay -1, and only date and track are shown.
@@ -319,22 +319,22 @@ Public Class Frame_Strecken
                     sieger1 = database.getRaceSerie(rsn).getSaison(aktSaison(rsn)).getRace(i).getResult3()(0)
                 End If
                 If fastest1 <> -1 Then
-                    sieger1Label(rsn, temp) = New Label
-                    With sieger1Label(rsn, temp)
+                    sieger1Label(rsn, row) = New Label
+                    With sieger1Label(rsn, row)
                         .Text = database.getRaceSerie(rsn).getDriver(fastest1).getName
                         .ForeColor = Drawing.Color.Blue
-                        .SetBounds(283, 20 * temp, 130, 20)
+                        .SetBounds(283, 20 * row, 130, 20)
                         AddHandler .Click, AddressOf labelClick
                     End With
-                    panel(rsn).Controls.Add(sieger1Label(rsn, temp))
+                    panel(rsn).Controls.Add(sieger1Label(rsn, row))
                     ' Flag boxes are stored by race index i, while the labels of the same row are
-                    ' stored by row temp.
+                    ' stored by row.
                     land1(rsn, i) = New PictureBox
                     With land1(rsn, i)
                         .SizeMode = PictureBoxSizeMode.StretchImage
                         ' The flag sits 2 px below the row top at 20 x 13 px, 25 px to the left of
                         ' the name label in the same column.
-                        .SetBounds(258, 20 * temp + 2, 20, 13)
+                        .SetBounds(258, 20 * row + 2, 20, 13)
                         land1_code = database.getRaceSerie(rsn).getDriver(fastest1).getNation
                         ' The flag path is pfad & "images\" & nation code & ".jpg", joined with no
                         ' separator of its own, so pfad has to end with one. If that file is
@@ -355,18 +355,18 @@ Public Class Frame_Strecken
                     panel(rsn).Controls.Add(land1(rsn, i))
                 End If
                 If pole1 <> -1 Then
-                    sieger2Label(rsn, temp) = New Label
-                    With sieger2Label(rsn, temp)
+                    sieger2Label(rsn, row) = New Label
+                    With sieger2Label(rsn, row)
                         .Text = database.getRaceSerie(rsn).getDriver(pole1).getName
                         .ForeColor = Drawing.Color.Blue
-                        .SetBounds(458, 20 * temp, 130, 20)
+                        .SetBounds(458, 20 * row, 130, 20)
                         AddHandler .Click, AddressOf labelClick
                     End With
-                    panel(rsn).Controls.Add(sieger2Label(rsn, temp))
+                    panel(rsn).Controls.Add(sieger2Label(rsn, row))
                     land2(rsn, i) = New PictureBox
                     With land2(rsn, i)
                         .SizeMode = PictureBoxSizeMode.StretchImage
-                        .SetBounds(433, 20 * temp + 2, 20, 13)
+                        .SetBounds(433, 20 * row + 2, 20, 13)
                         land2_code = database.getRaceSerie(rsn).getDriver(pole1).getNation
                         land2_temppfad = database.getTools().pfad & "images\" & land2_code & ".jpg"
                         If System.IO.File.Exists(land2_temppfad) Then
@@ -383,18 +383,18 @@ Public Class Frame_Strecken
                     panel(rsn).Controls.Add(land2(rsn, i))
                 End If
                 If sieger1 <> -1 Then
-                    sieger3Label(rsn, temp) = New Label
-                    With sieger3Label(rsn, temp)
+                    sieger3Label(rsn, row) = New Label
+                    With sieger3Label(rsn, row)
                         .Text = database.getRaceSerie(rsn).getDriver(sieger1).getName
                         .ForeColor = Drawing.Color.Blue
-                        .SetBounds(633, 20 * temp, 130, 20)
+                        .SetBounds(633, 20 * row, 130, 20)
                         AddHandler .Click, AddressOf labelClick
                     End With
-                    panel(rsn).Controls.Add(sieger3Label(rsn, temp))
+                    panel(rsn).Controls.Add(sieger3Label(rsn, row))
                     land3(rsn, i) = New PictureBox
                     With land3(rsn, i)
                         .SizeMode = PictureBoxSizeMode.StretchImage
-                        .SetBounds(608, 20 * temp + 2, 20, 13)
+                        .SetBounds(608, 20 * row + 2, 20, 13)
                         land3_code = database.getRaceSerie(rsn).getDriver(sieger1).getNation
                         land3_temppfad = database.getTools().pfad & "images\" & land3_code & ".jpg"
                         If System.IO.File.Exists(land3_temppfad) Then
