@@ -169,9 +169,9 @@ Public Class Frame_AllDrivers
 
                 For i = 0 To database.getRaceSerie(rsn).getNrOfDrivers() - 1
                     display(rsn, i) = database.getRaceSerie(rsn).getDriverAt(i).getID()
-                    Dim fahrer As String = database.getRaceSerie(rsn).getDriverAt(i).getNation()
+                    Dim fahrerNation As String = database.getRaceSerie(rsn).getDriverAt(i).getNation()
                     'nationen
-                    If Not containsList(nation, fahrer) Then
+                    If Not containsList(nation, fahrerNation) Then
 
                         ReDim Preserve nation(nationLaenge)
 
@@ -186,9 +186,9 @@ Public Class Frame_AllDrivers
                         ' Holds the index of the last nation added, one less than the number of
                         ' nations, e.g. 3 nations store 2.
                         allNationsLength(rsn) = nationLaenge
-                        nation(nationLaenge) = fahrer
+                        nation(nationLaenge) = fahrerNation
                         allNations(rsn, nationLaenge) = New Nation
-                        allNations(rsn, nationLaenge).setNation(fahrer)
+                        allNations(rsn, nationLaenge).setNation(fahrerNation)
                         allNations(rsn, nationLaenge).addEntry(database.getRaceSerie(rsn).getDriverAt(i).getFRounds, database.getRaceSerie(rsn).getDriverAt(i).getPoles, database.getRaceSerie(rsn).getDriverAt(i).getWins, database.getRaceSerie(rsn).getDriverAt(i).getChampionTitel, database.getRaceSerie(rsn).getDriverAt(i).getPoints)
                         nationLaenge += 1
                     Else
@@ -196,7 +196,7 @@ Public Class Frame_AllDrivers
                         For y As Integer = 0 To nationLaenge - 1
                             ' Find the slot of an already known nation to add this driver's totals
                             ' to it.
-                            If String.Compare(allNations(rsn, y).getName(), fahrer) = 0 Then
+                            If String.Compare(allNations(rsn, y).getName(), fahrerNation) = 0 Then
                                 pos = y
                             End If
                         Next
