@@ -409,8 +409,7 @@ Public Class Frame_AllDrivers
         ' below.
         Dim currentDriver() As Integer = {-1}
 
-        Dim d As DateTime = DateTime.Now
-        Dim year As Integer = d.Year
+        Dim year As Integer = DateTime.Now.Year
 
         If database.getRaceSerie(rsn).getNrOfSaisons() > 0 Then
             ' Only the last stored season counts, and only if its year is the current calendar
