@@ -233,14 +233,14 @@ Public Class Frame_Teamdetails
                     Dim nat As String = db.getRaceSerie(rsn).getDriver(showDrivers(i)).getNation()
                     ' The flag file is named after the nation. It falls back to default.jpg, and
                     ' if that is also missing the box stays empty.
-                    Dim ct As String = db.getTools().pfad() + "images\" + nat + ".jpg"
-                    If System.IO.File.Exists(ct) Then
-                        .ImageLocation = ct
+                    Dim flagPath As String = db.getTools().pfad() + "images\" + nat + ".jpg"
+                    If System.IO.File.Exists(flagPath) Then
+                        .ImageLocation = flagPath
                         .Load()
                     Else
-                        ct = db.getTools().pfad() + "images\default.jpg"
-                        If System.IO.File.Exists(ct) Then
-                            .ImageLocation = ct
+                        flagPath = db.getTools().pfad() + "images\default.jpg"
+                        If System.IO.File.Exists(flagPath) Then
+                            .ImageLocation = flagPath
                             .Load()
                         End If
                     End If
