@@ -630,9 +630,7 @@ Public Class Frame_EditRaceResult
         Dim aPID, aFID, aPIdx, aFIdx, id, saIdx, tID, tIdx As Integer
 
         If (db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult2()(0) <> -1) Then
-            Dim rszi As Integer
-            rszi = db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult2().Length - 1
-            For i = 0 To rszi
+            For i = 0 To db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult2().Length - 1
                 id = db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult2()(i)
                 saIdx = getListNrByID(db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult2()(i))
                 tID = db.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(saIdx).getTeamID() 'Team suchen
@@ -685,9 +683,7 @@ Public Class Frame_EditRaceResult
         Dim aPID, aFID, aPIdx, aFIdx, id, saIdx, tID, tIdx As Integer
 
         If (db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult3()(0) <> -1) Then
-            Dim rszi As Integer
-            rszi = db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult3().Length - 1
-            For i = 0 To rszi
+            For i = 0 To db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult3().Length - 1
                 id = db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult3()(i)
                 saIdx = getListNrByID(db.getRaceSerie(rsn).getSaison(aktSaison).getRace(aktRaceNr).getResult3()(i))
                 tID = db.getRaceSerie(rsn).getSaison(aktSaison).getActiveDrivers(saIdx).getTeamID() 'Team suchen
