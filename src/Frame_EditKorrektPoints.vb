@@ -226,12 +226,12 @@ Public Class Frame_EditKorrektPoints
 
         If aktSaison <> -1 Then
             Try
-                Dim kerl As Double
+                Dim punkte As Double
                 For drivers As Integer = 0 To database.getRaceSerie(rsn).getSaison(aktSaison).getNrOfDrivers() - 1
-                    kerl = Double.Parse(punkteFahrer(drivers).Text)
+                    punkte = Double.Parse(punkteFahrer(drivers).Text)
                 Next
                 For teams As Integer = 0 To database.getRaceSerie(rsn).getSaison(aktSaison).getNrOfTeams() - 1
-                    kerl = Double.Parse(punkteTeam(teams).Text)
+                    punkte = Double.Parse(punkteTeam(teams).Text)
                 Next
             Catch ex As Exception
                 bool = False
