@@ -245,11 +245,11 @@ Public Class Frame_EditAllTracks
             MsgBox("Ungültige Eingaben")
         End If
     End Sub
-    Private Function existsName(ByVal name As String, ByVal nrInList As Integer, ByVal newDriv As Boolean) As Boolean
+    Private Function existsName(ByVal name As String, ByVal nrInList As Integer, ByVal isNewTrack As Boolean) As Boolean
         existsName = False
 
         For i = 0 To database.getRaceSerie(rsn).getNrOfTracks - 1
-            If newDriv Then
+            If isNewTrack Then
                 If String.Compare(database.getRaceSerie(rsn).getTrackAt(i).getName.ToLower, name.ToLower) = 0 Then
                     existsName = True
                 End If
@@ -280,7 +280,7 @@ Public Class Frame_EditAllTracks
         ' runs when the user answers No.
         loadTrack()
     End Sub
-    Private Sub TextBox1_Enter(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TextBox1.KeyPress
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Then
             searchNextTrack()
             ' Handled suppresses the Return key so it only starts the search.
