@@ -1,4 +1,4 @@
-''' <summary>Issue 5: the about window, Über → DatenBank.</summary>
+''' <summary>The about window, Über → DatenBank.</summary>
 Public Class AboutTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Issue 8: Bearbeiten → Datenbank bearbeiten → Fahrer (Frame_EditAllDrivers).</summary>
+''' <summary>Bearbeiten → Datenbank bearbeiten → Fahrer (Frame_EditAllDrivers).</summary>
 Public Class EditDriversTests
 
     ''' <summary>Opens the driver editor from Start's menu on the test series.</summary>

@@ -1,4 +1,4 @@
-''' <summary>Issue 6: Datei → Neue Rennserie / Rennserie bearbeiten (Frame_Edit_RS).</summary>
+''' <summary>Datei → Neue Rennserie / Rennserie bearbeiten (Frame_Edit_RS).</summary>
 Public Class EditRSTests
 
     <Fact>
@@ -53,7 +53,7 @@ Public Class EditRSTests
         Dim f As Frame_Edit_RS = Forms.Frame_Edit_RS
         Assert.Equal("Testserie", f.TextBox1.Text)
         f.TextBox2.Lines = {"25", "18", "15"}
-        ' Issue 18: a decimal as the German user types it.
+        ' A decimal as the German user types it.
         f.TextBox6.Text = "0,5"
         f.Button1.PerformClick()
         Assert.Contains("Fastest1=0,5", DataFile(Path.Combine("Testserie", "data.xrdb")))

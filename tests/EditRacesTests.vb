@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Issue 13: Bearbeiten → Rennergebnis eintragen leads to the result of each race.</summary>
+''' <summary>Bearbeiten → Rennergebnis eintragen leads to the result of each race.</summary>
 Public Class EditRacesTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Issue 12: Bearbeiten → Saison → Bearbeiten keeps a season's drivers and races.</summary>
+''' <summary>Bearbeiten → Saison → Bearbeiten keeps a season's drivers and races.</summary>
 Public Class EditSaisonTests
 
     ''' <summary>Opens the form from Start's menu on the test series and picks the season of that year.</summary>

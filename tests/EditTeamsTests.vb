@@ -1,4 +1,4 @@
-''' <summary>Issue 9: Bearbeiten → Datenbank bearbeiten → Teams (Frame_EditAllTeams).</summary>
+''' <summary>Bearbeiten → Datenbank bearbeiten → Teams (Frame_EditAllTeams).</summary>
 Public Class EditTeamsTests
 
     ''' <summary>Opens the team editor from Start's menu on the test series.</summary>

@@ -1,4 +1,4 @@
-''' <summary>Issue 3: export and the editors already in src/, run on the imported test series.</summary>
+''' <summary>Export, import and the editors, run on the imported test series.</summary>
 Public Class EditorTests
 
     ''' <summary>The text box beside the label showing name on a panel of the points editor.</summary>
@@ -23,7 +23,7 @@ Public Class EditorTests
 
         s.Close()
         s = AcceptedStart()
-        ' Issue 27: the file without its end marker is reported and not taken in.
+        ' The file without its end marker is reported and not taken in.
         Dim cut As String = Path.Combine(Path.GetTempPath(), "RacingDB-Export-ohne-Ende.xrdb")
         File.WriteAllText(cut, File.ReadAllText(target).Replace("!Dataset", ""))
         Using boxes As New MessageBoxes()
@@ -40,7 +40,7 @@ Public Class EditorTests
         s.Close()
     End Sub
 
-    ''' <summary>Issue 19: the tabs are rebuilt by an import while a tab's button has the focus.</summary>
+    ''' <summary>The tabs are rebuilt by an import while a tab's button has the focus.</summary>
     <Fact>
     Public Sub ImportAfterTabButtonRebuildsTabs()
         Dim file As String = Path.Combine(Path.GetTempPath(), "RacingDB-Zweitserie.xrdb")
@@ -82,7 +82,7 @@ Public Class EditorTests
         Assert.Equal(6.0, serie.getTrack(1).getLength)
     End Sub
 
-    ''' <summary>Issue 21: a hit on the last track tested is selected with no message.</summary>
+    ''' <summary>A hit on the last track tested is selected with no message.</summary>
     <Fact>
     Public Sub TrackSearchHitOnLastTestedTrack()
         Dim s As Start = StartWithTestSeries()
@@ -124,7 +124,7 @@ Public Class EditorTests
         Assert.Equal(28.0, saison.getActiveDrivers().Take(saison.getNrOfDrivers).Single(Function(d) d.getDriverID = 0).getPoints)
     End Sub
 
-    ''' <summary>Issue 21: the title a correction moves counts in the series' order by titles.</summary>
+    ''' <summary>The title a correction moves counts in the series' order by titles.</summary>
     <Fact>
     Public Sub KorrektPointsNewChampionMovesUpInOrderByTitles()
         Dim s As Start = StartWithTestSeries()

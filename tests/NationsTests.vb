@@ -1,4 +1,4 @@
-''' <summary>Issue 10: Bearbeiten → Datenbank bearbeiten → Länder (Frame_EditLaenderliste).</summary>
+''' <summary>Bearbeiten → Datenbank bearbeiten → Länder (Frame_EditLaenderliste).</summary>
 Public Class NationsTests
 
     Private Function OpenNations() As Frame_EditLaenderliste

@@ -1,4 +1,4 @@
-''' <summary>Issue 11: Bearbeiten → Saison → Neu (Frame_EditNewSaison).</summary>
+''' <summary>Bearbeiten → Saison → Neu (Frame_EditNewSaison).</summary>
 Public Class NewSaisonTests
 
     Private Function Years(ByVal serie As RaceSerie) As Integer()

@@ -1,4 +1,4 @@
-''' <summary>Issue 3: Database.load_old_Database converts a series from the old .wf1 folders.</summary>
+''' <summary>Database.load_old_Database converts a series from the old .wf1 folders.</summary>
 Public Class OldDatabaseTests
 
     ''' <summary>
@@ -40,7 +40,7 @@ Public Class OldDatabaseTests
         Assert.Equal({-1}, saison.getRace(1).getResult1)
         Assert.Equal({2008, 1, 1}, {serie.getChampion(0).getYear, serie.getChampion(0).getDriverID, serie.getChampion(0).getTeamID})
 
-        ' Issue 27: a second old series in the same session, one without a team season file.
+        ' A second old series in the same session, one without a team season file.
         Dim zweite As String = Path.Combine(DataDir, "Zweitserie")
         CopyDir(TestData("Altserie"), zweite)
         File.Delete(Path.Combine(zweite, "Teams", "Saison 2008.wf1"))

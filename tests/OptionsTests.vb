@@ -1,4 +1,4 @@
-''' <summary>Issue 7: Bearbeiten → Optionen, Frame_EditOptions.</summary>
+''' <summary>Bearbeiten → Optionen, Frame_EditOptions.</summary>
 Public Class OptionsTests
 
     ''' <summary>Opens the options as Bearbeiten → Optionen does.</summary>

@@ -1,4 +1,4 @@
-''' <summary>Issue 14: Bearbeiten → Punktabzug deducts points from a driver or a team of a season.</summary>
+''' <summary>Bearbeiten → Punktabzug deducts points from a driver or a team of a season.</summary>
 Public Class RemovePointsTests
 
     <Fact>
@@ -19,7 +19,7 @@ Public Class RemovePointsTests
         s.Close()
     End Sub
 
-    ''' <summary>Issue 21: the title the deduction moves counts in the series' order by titles.</summary>
+    ''' <summary>The title the deduction moves counts in the series' order by titles.</summary>
     <Fact>
     Public Sub NewChampionMovesUpInOrderByTitles()
         Dim s As Start = StartWithTestSeries()

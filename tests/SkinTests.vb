@@ -1,4 +1,4 @@
-''' <summary>Issue 4: Skins → Skins bearbeiten, a skin made, saved, reopened and assigned to a series.</summary>
+''' <summary>Skins → Skins bearbeiten, a skin made, saved, reopened and assigned to a series.</summary>
 Public Class SkinTests
 
     <Fact>
@@ -17,7 +17,7 @@ Public Class SkinTests
         End Using
 
         s.SkinsZuRennserienZuordnenToolStripMenuItem.PerformClick()
-        ' Item 0 is "default", item 1 the only skin, by its folder's name (issue 20).
+        ' Item 0 is "default", item 1 the only skin, by its folder's name.
         Dim combo As ComboBox = Forms.Frame_EditSkinsToRS.Panel1.Controls.OfType(Of ComboBox).Single
         Assert.Equal({"default", "Rot"}, combo.Items.Cast(Of String))
         combo.SelectedIndex = 1
@@ -53,7 +53,7 @@ Public Class SkinTests
         Assert.Equal("Alle Fahrer", f.Button4.Text)
         Assert.Equal(New Point(7, 8), f.Button4.Location)
         Assert.Equal({"7", "8"}, {f.TextBox10.Text, f.TextBox9.Text})
-        ' Issue 26: a file that is no picture leaves the Teams field as it was.
+        ' A file that is no picture leaves the Teams field as it was.
         Dim kein As String = Path.Combine(Path.GetTempPath, "SkinTests", "kein.jpg")
         Directory.CreateDirectory(Path.GetDirectoryName(kein))
         File.WriteAllText(kein, "kein Bild")
@@ -71,7 +71,7 @@ Public Class SkinTests
         s.Close()
     End Sub
 
-    ''' <summary>Issue 20: a skin read from its folder is listed by name, and a second of that name is refused.</summary>
+    ''' <summary>A skin read from its folder is listed by name, and a second of that name is refused.</summary>
     <Fact>
     Public Sub SkinOfExistingNameIsRefused()
         Dim s As Start = AcceptedStart()
@@ -88,7 +88,7 @@ Public Class SkinTests
         s.Close()
     End Sub
 
-    ''' <summary>Issue 26: Löschen takes the whole folder, also a file that is no part of the skin.</summary>
+    ''' <summary>Löschen takes the whole folder, also a file that is no part of the skin.</summary>
     <Fact>
     Public Sub SkinWithOtherFileIsDeleted()
         Dim s As Start = AcceptedStart()

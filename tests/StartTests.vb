@@ -1,4 +1,4 @@
-''' <summary>Issue 2: the first start, the terms of use and the build of the main window.</summary>
+''' <summary>The first start, the terms of use and the build of the main window.</summary>
 Public Class StartTests
 
     <Fact>
@@ -26,7 +26,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Issue 26: the terms closed with the window's close box, then shown again from the About
+    ''' The terms closed with the window's close box, then shown again from the About
     ''' window (init2) as Start opens it, and accepted there.
     ''' </summary>
     <Fact>
@@ -45,7 +45,7 @@ Public Class StartTests
         s.Close()
     End Sub
 
-    ''' <summary>Issue 18: a coming race whose day is above 12, imported in a series file.</summary>
+    ''' <summary>A coming race whose day is above 12, imported in a series file.</summary>
     <Fact>
     Public Sub ComingRaceAfterThe12thIsListed()
         Dim race As New Date(Date.Today.Year + 1, 1, 16)

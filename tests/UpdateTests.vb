@@ -1,7 +1,7 @@
 Imports System.Net
 
 ''' <summary>
-''' Issue 15: Updates → Online nach Updates suchen against the stand-in update server in
+''' Updates → Online nach Updates suchen against the stand-in update server in
 ''' stubs/updateserver, reached as the program reaches it: through the proxy setting.
 ''' </summary>
 Public Class UpdateTests
@@ -46,7 +46,7 @@ Public Class UpdateTests
         End Try
     End Sub
 
-    ''' <summary>Issue 19: a new series whose file does not load is reported and not taken in.</summary>
+    ''' <summary>A new series whose file does not load is reported and not taken in.</summary>
     <Fact>
     Public Sub BrokenSeriesIsReportedAndNothingChanges()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "RacingDB-Updateserver")

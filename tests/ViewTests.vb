@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 3: the views and the detail windows on the imported test series, opened as Start opens
+''' The views and the detail windows on the imported test series, opened as Start opens
 ''' them. The 2026 season lists of Testserie are stored in file order (Max Muster first), so
 ''' standings are read on 2025.
 ''' </summary>
@@ -83,7 +83,7 @@ Public Class ViewTests
         Assert.Equal({"Datum", "Strecke", "Pole (1. Rennen)", "Sieger (1. Rennen)", "Sieger (2. Rennen)"}, RowOf(f, "Datum"))
         Assert.Equal({"12.04.2026", "Belgien / Spa", "Luca Rossi", "Luca Rossi", "Jean Dupont"}, RowOf(f, "12.04.2026"))
         Assert.Equal({"10.05.2026", "Deutschland / Hockenheim", "Max Muster", "Luca Rossi", "Max Muster"}, RowOf(f, "10.05.2026"))
-        ' Issue 28: opened again while "<" has the focus, the window shows the newest season.
+        ' Opened again while "<" has the focus, the window shows the newest season.
         ClickButton(s.TabControl1, "Strecken")
         Assert.Contains("Rennkalender 2030", TextsOf(f))
     End Sub
@@ -102,7 +102,7 @@ Public Class ViewTests
         Dim pane As Control = Find(Of TabPage)(f, "1. Rennen").Controls.OfType(Of Panel)().Single()
         ClickOn(Find(Of Label)(Find(Of GroupBox)(f, "Strecken"), "Deutschland / Hockenheim"))
         Assert.Contains("(2/2)", TextsOf(f))
-        ' Issue 28: the race list a season step replaces and the result panel a race change
+        ' The race list a season step replaces and the result panel a race change
         ' replaces are disposed.
         Assert.True(list.IsDisposed)
         Assert.True(pane.IsDisposed)
@@ -120,7 +120,7 @@ Public Class ViewTests
     End Sub
 
     ''' <summary>
-    ''' Issue 28: Ergebnisse opened again while the window shows an older season of a second series
+    ''' Ergebnisse opened again while the window shows an older season of a second series
     ''' whose newest season has no race yet.
     ''' </summary>
     <Fact>
@@ -152,7 +152,7 @@ Public Class ViewTests
         Dim shown As Control() = {Find(Of GroupBox)(f, "Fahrerwertung:").Controls(0), Find(Of GroupBox)(f, "Teamwertung:").Controls(0)}
         ClickFocused(f, "<")
         Assert.Contains("2025", TextsOf(f))
-        ' Issue 28: the panels a season step replaces are disposed.
+        ' The panels a season step replaces are disposed.
         Assert.All(shown, Sub(c) Assert.True(c.IsDisposed))
         Dim drivers As GroupBox = Find(Of GroupBox)(f, "Fahrerwertung:")
         Assert.Equal({"1)", "Max Muster", "Rot Racing", "22"}, RowOf(drivers, "Max Muster"))
@@ -172,7 +172,7 @@ Public Class ViewTests
         Dim f As Frame_AllDrivers = Forms.Frame_AllDrivers
         Assert.Equal({"1)", "Max Muster", "01.02.1995", "Deutschland", "1", "3", "3", "1", "45"}, RowOf(f, "Max Muster"))
         Assert.Equal({"4)", "Tom Schmidt", "12.12.1999", "Deutschland", "0", "0", "0", "1", "29"}, RowOf(f, "Tom Schmidt"))
-        ' Issue 25: a search after a Clear disposes the rows it replaces, and Clear shows all again.
+        ' A search after a Clear disposes the rows it replaces, and Clear shows all again.
         ClickButton(f, "Clear")
         Dim row As Label = Find(Of Label)(f, "Tom Schmidt")
         f.TabControl1.TabPages(0).Controls.OfType(Of TextBox)().First().Text = "Max"
@@ -185,7 +185,7 @@ Public Class ViewTests
         Assert.Equal({"1)", "Deutschland", "1", "3", "3", "2", "74"}, RowOf(l, "Deutschland"))
         Assert.Equal({"2)", "Italien", "1", "2", "2", "3", "47"}, RowOf(l, "Italien"))
         Assert.Equal({"3)", "Frankreich", "0", "1", "1", "1", "33"}, RowOf(l, "Frankreich"))
-        ' Issue 25: Alle Fahrer again while Suchen has the focus, then of a second series.
+        ' Alle Fahrer again while Suchen has the focus, then of a second series.
         Find(Of Button)(f, "Suchen").Select()
         ClickButton(s.TabControl1, "Alle Fahrer")
         s.NeueRennserieToolStripMenuItem1.PerformClick()
@@ -291,7 +291,7 @@ Public Class ViewTests
         Assert.Equal({"1)", "Max Muster", "3 Poles"}, TextsOf(Find(Of GroupBox)(f, "Meiste Poles")))
         Assert.Equal({"1)", "Luca Rossi", "3 x"}, TextsOf(Find(Of GroupBox)(f, "Meiste Schnellste Runden")))
         Assert.Contains("Rundenlänge: 5 km", TextsOf(f))
-        ' Issue 19: a second track while the details are open.
+        ' A second track while the details are open.
         ClickOn(Find(Of Label)(Forms.Frame_Strecken, "Belgien / Spa"))
         Assert.Equal("Spa GP", f.Text)
         Assert.Contains("Rundenlänge: 7 km", TextsOf(f))
